@@ -28,7 +28,8 @@ runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.cons
 export HOME=$(mktemp -d)
 cp stubs/alsa/asoundrc "$HOME/.asoundrc"
 export MONO_IOMAP=all SOUND_OUT="$HOME/sound-out.raw"
-[ -f stubs/ptyshim/ptyshim.so ] && export PTYSHIM="$root/stubs/ptyshim/ptyshim.so"
+# Mono opens a serial port only where the modem-line ioctls are answered: the pty shim does that.
+[ -f stubs/ptyshim/ptyshim.so ] && export LD_PRELOAD="$root/stubs/ptyshim/ptyshim.so"
 
 passed=0; failed=0; status=0
 for dll in $(find . -path '*/tests/*/bin/Debug/net48/*.Tests.dll' | sort); do

@@ -75,7 +75,7 @@ Module modBatchProcessing
             Dim strErrorMessage As String = ""
             TempFileBytes = modShotFile.IsValidFileNRT(ShotFileInfo.FileName, strErrorMessage)
 
-            If TempFileBytes IsNot Nothing Then
+            If TempFileBytes IsNot Nothing AndAlso TempFileBytes.Length > 0 AndAlso strErrorMessage.Length = 0 Then
                 If TempFileBytes.Length > 0 And strErrorMessage.Length = 0 Then
                     modShotFile.ParseFileBytes(TempFileBytes, ShotFileInfo, True)
 
@@ -354,7 +354,7 @@ Module modBatchProcessing
             Dim strErrorMessage As String = ""
             TempFileBytes = modShotFile.IsValidFileNRT(ShotFileInfo.FileName, strErrorMessage)
 
-            If TempFileBytes IsNot Nothing Then
+            If TempFileBytes IsNot Nothing AndAlso TempFileBytes.Length > 0 AndAlso strErrorMessage.Length = 0 Then
                 If TempFileBytes.Length > 0 And strErrorMessage.Length = 0 Then
                     modShotFile.ParseFileBytes(TempFileBytes, ShotFileInfo, True)
 
@@ -520,7 +520,7 @@ Module modBatchProcessing
             Dim strErrorMessage As String = ""
             TempFileBytes = modShotFile.IsValidFileNRT(ShotFileInfo.FileName, strErrorMessage)
 
-            If TempFileBytes IsNot Nothing Then
+            If TempFileBytes IsNot Nothing AndAlso TempFileBytes.Length > 0 AndAlso strErrorMessage.Length = 0 Then
                 If TempFileBytes.Length > 0 And strErrorMessage.Length = 0 Then
                     modShotFile.ParseFileBytes(TempFileBytes, ShotFileInfo, True)
 
@@ -663,7 +663,7 @@ Module modBatchProcessing
             Dim strErrorMessage As String = ""
             TempFileBytes = modShotFile.IsValidFileNRT(ShotFileInfo.FileName, strErrorMessage)
 
-            If TempFileBytes IsNot Nothing Then
+            If TempFileBytes IsNot Nothing AndAlso TempFileBytes.Length > 0 AndAlso strErrorMessage.Length = 0 Then
                 If TempFileBytes.Length > 0 And strErrorMessage.Length = 0 Then
                     modShotFile.ParseFileBytes(TempFileBytes, ShotFileInfo, True)
 
@@ -809,7 +809,7 @@ Module modBatchProcessing
             Dim strErrorMessage As String = ""
             TempFileBytes = modShotFile.IsValidFileNRT(ShotFileInfo.FileName, strErrorMessage)
 
-            If TempFileBytes IsNot Nothing Then
+            If TempFileBytes IsNot Nothing AndAlso TempFileBytes.Length > 0 AndAlso strErrorMessage.Length = 0 Then
                 If TempFileBytes.Length > 0 And strErrorMessage.Length = 0 Then
                     modShotFile.ParseFileBytes(TempFileBytes, ShotFileInfo, True)
 

@@ -238,7 +238,7 @@ Module modSmoothPressures
             Dim SelectedFileNRT() As Byte
             OneFileInfo.FileName = strCurrentFilePath
             SelectedFileNRT = IsValidFileNRT(OneFileInfo.FileName, strErrorMessage)
-            If SelectedFileNRT IsNot Nothing Then
+            If SelectedFileNRT IsNot Nothing AndAlso SelectedFileNRT.Length > 0 AndAlso strErrorMessage.Length = 0 Then
                 If SelectedFileNRT.Length > 0 And strErrorMessage.Length = 0 Then
                     'Call the subroutine to parse the file into the data structure
                     ParseFileBytes(SelectedFileNRT, OneFileInfo, True)

@@ -1458,6 +1458,7 @@ AutoGainSignalError:
 
                         .SignalTrace.FixedCalliperCount = sfiThisRecord.AnalysisInfo.FixedCalliperCount
                         .SignalTrace.AcousticVelocityCount = sfiThisRecord.AnalysisInfo.AcousticVelocityCount
+                        .SignalTrace.ManuallyEnteredCount = sfiThisRecord.AnalysisInfo.ManuallyEnteredCount
                         .SignalTrace.RollingCalliperCount = sfiThisRecord.AnalysisInfo.RollingCalliperCount
 
                         .SignalTrace.Pressure = sfiThisRecord.Pressure
