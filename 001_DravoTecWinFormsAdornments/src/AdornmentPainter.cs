@@ -38,10 +38,10 @@ namespace DravoTec.WinForms.Adornments {
 		}
 
 		internal static Rectangle ReadRectangle(IDataReader reader) {
-			int x = reader.a();
-			int y = reader.a();
-			int width = reader.a();
-			int height = reader.a();
+			int x = reader.ReadInt32();
+			int y = reader.ReadInt32();
+			int width = reader.ReadInt32();
+			int height = reader.ReadInt32();
 			return new Rectangle(x, y, width, height);
 		}
 
@@ -77,16 +77,16 @@ namespace DravoTec.WinForms.Adornments {
 		/// A count of zero yields null rather than an empty array, so callers must check for null.
 		/// </summary>
 		internal static Segment[] ReadSegments(IDataReader reader) {
-			int count = reader.a();
+			int count = reader.ReadInt32();
 			if (count == 0)
 				return null;
 			Segment[] segments = new Segment[count];
 			for (int index = 0; index < count; index++) {
-				segments[index].e = (ColorSource)reader.a();
-				segments[index].a = reader.a();
-				segments[index].b = reader.a();
-				segments[index].c = reader.a();
-				segments[index].d = reader.a();
+				segments[index].Flags = (ColorSource)reader.ReadInt32();
+				segments[index].Left = reader.ReadInt32();
+				segments[index].Top = reader.ReadInt32();
+				segments[index].Right = reader.ReadInt32();
+				segments[index].Bottom = reader.ReadInt32();
 			}
 			return segments;
 		}
@@ -106,7 +106,7 @@ namespace DravoTec.WinForms.Adornments {
 				return;
 			if (path == null)
 				path = reader.a((string)null, name, ".txt", AdornmentResources.c);
-			if (!reader.c(path))
+			if (!reader.Open(path))
 				return;
 
 			this.Flags = (PainterFlags)ReadEnum(reader, typeof(PainterFlags));
@@ -130,15 +130,15 @@ namespace DravoTec.WinForms.Adornments {
 			this.LabelBounds = ReadRectangle(reader);
 			this.ClientBounds = ReadRectangle(reader);
 			this.ValueBounds = ReadRectangle(reader);
-			this.Indent = reader.a();
+			this.Indent = reader.ReadInt32();
 			this.TitleBounds = ReadRectangle(reader);
-			this.Spacing = reader.a();
+			this.Spacing = reader.ReadInt32();
 			this.BorderBounds = ReadRectangle(reader);
 			this.ShadowBounds = ReadRectangle(reader);
 			this.Segments = ReadSegments(reader);
 			this.MarginBounds = ReadRectangle(reader);
 
-			int layerCount = reader.a();
+			int layerCount = reader.ReadInt32();
 			if (layerCount != 0) {
 				this.Layers = new ElementAdornment[layerCount];
 				for (int index = 0; index < layerCount; index++)
@@ -152,9 +152,9 @@ namespace DravoTec.WinForms.Adornments {
 			}
 
 			this.LoadCustomData(reader);
-			// Closes the section opened by reader.c(path); it runs only after LoadCustomData, so
+			// Closes the section opened by reader.Open(path); it runs only after LoadCustomData, so
 			// subclasses read their extra data from the same section.
-			reader.c();
+			reader.Close();
 		}
 
 		protected virtual void LoadCustomData(IDataReader reader) {
@@ -167,11 +167,11 @@ namespace DravoTec.WinForms.Adornments {
 		public static PainterFlags ReadFlags(IDataReader reader, string path, out string value) {
 			PainterFlags flags = 0;
 			value = null;
-			if (reader.c(path)) {
+			if (reader.Open(path)) {
 				flags = (PainterFlags)ReadEnum(reader, typeof(PainterFlags));
 				if ((flags & PainterFlags.InternalRectObj) != 0)
 					reader.b();
-				reader.c();
+				reader.Close();
 			}
 			return flags;
 		}

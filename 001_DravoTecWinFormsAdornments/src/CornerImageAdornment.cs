@@ -37,8 +37,8 @@ namespace DravoTec.WinForms.Adornments
 		#region -- DrawSide ------------------------------
 		override public void DrawSide( IGraphicsEx gr, CornerPlacement part, ref Rectangle r )
 		{
-			BitmapSlice image = ImageSource.GetSlice( part );
-			BitmapSlice mask = MaskSource.GetSlice( part );
+			BitmapSlice image = ImageSource[ part ];
+			BitmapSlice mask = MaskSource[ part ];
 			gr.DrawImage( mask.Image, r, mask.Bounds.X, mask.Bounds.Y, mask.Bounds.Width, mask.Bounds.Height,
 				GraphicsUnit.Pixel, ColorAttributes );
 			if ( image.Image != null )
@@ -50,8 +50,8 @@ namespace DravoTec.WinForms.Adornments
 		#region -- DrawSideRepeated ----------------------
 		override public void DrawSideRepeated( IGraphicsEx gr, CornerPlacement part, ref Rectangle r, int tileMode, bool horizontal )
 		{
-			BitmapSlice image = ImageSource.GetSlice( part );
-			BitmapSlice mask = MaskSource.GetSlice( part );
+			BitmapSlice image = ImageSource[ part ];
+			BitmapSlice mask = MaskSource[ part ];
 			Rectangle imageRect = image.Bounds, maskRect = mask.Bounds;
 			int maskX, maskY, maskWidth, maskHeight, imageX, imageY, imageWidth, imageHeight;
 
@@ -183,7 +183,7 @@ namespace DravoTec.WinForms.Adornments
 		#region -- DrawCorner ----------------------------
 		private void DrawCorner( IGraphicsEx gr, CornerPlacement part, Point point, ImageAttributes imageAttr )
 		{
-			BitmapSlice mask = MaskSource.GetSlice( part );
+			BitmapSlice mask = MaskSource[ part ];
 			Rectangle rect = mask.Bounds;
 			// Right and bottom corners are anchored by their far edge, so the point is moved back
 			// by the slice size.
@@ -242,17 +242,17 @@ namespace DravoTec.WinForms.Adornments
 			ImageStrip strip;
 			// Sizes come from the image strip, or from the mask strip when the image strip is
 			// empty.
-			if ( ImageSource.IsEmpty() )
+			if ( ImageSource.IsEmpty )
 				strip = MaskSource;
 			else
 				strip = ImageSource;
 
 			if ( part != 0 )
 			{
-				BitmapSlice slice = strip.GetSlice( part );
+				BitmapSlice slice = strip[ part ];
 				// A part whose image slice is absent is measured by its mask slice.
 				if ( slice.Image == null )
-					return MaskSource.GetSlice( part ).Bounds.Size;
+					return MaskSource[ part ].Bounds.Size;
 				return slice.Bounds.Size;
 			}
 
@@ -290,8 +290,8 @@ namespace DravoTec.WinForms.Adornments
 			else
 				return new Size( 0, 0 );
 
-			Size firstSize = strip.GetSlice( first ).Bounds.Size;
-			Size secondSize = strip.GetSlice( second ).Bounds.Size;
+			Size firstSize = strip[ first ].Bounds.Size;
+			Size secondSize = strip[ second ].Bounds.Size;
 			// A combined part is as large as the larger of its two slices in each dimension.
 			return new Size(Math.Max(firstSize.Width, secondSize.Width), Math.Max(firstSize.Height, secondSize.Height));
 		}

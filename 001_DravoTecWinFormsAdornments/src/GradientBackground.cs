@@ -109,14 +109,14 @@ namespace DravoTec.WinForms.Adornments
 			if (!this.rectPaint.IsEmpty)
 			{
 				rcGradient = this.rectPaint;
-				if ((paintInfo.paintBar & PaintBarFlags.LastAlwaysVisible) == 0)
+				if ((paintInfo.paintBar & PaintBar.FieldNames) == 0)
 				{
 					// Shift the stored rectangle by the paint origin plus offset, so that its
 					// position stays consistent with the rectangle being painted.
 					rcGradient.X = this.rectPaint.X - (rcAbsolute.X + adornmentInfo.ptOffset.X);
 					rcGradient.Y = this.rectPaint.Y - (rcAbsolute.Y + adornmentInfo.ptOffset.Y);
 				}
-				else if ((paintInfo.paintBar & PaintBarFlags.Absolute) == 0)
+				else if ((paintInfo.paintBar & PaintBar.AtIndicator) == 0)
 					rcGradient = rcAbsolute;
 			}
 			else
@@ -166,7 +166,7 @@ namespace DravoTec.WinForms.Adornments
 				// the effect area is used when no positions or factors were specified
 				float[] positions = null;
 				float[] factors = null;
-				if (floatsPosition != null)
+				if (floatsPosition != null && floatsPosition.Count != 0)
 				{
 					positions = new float[floatsPosition.Count];
 					floatsPosition.CopyTo(positions, 0);
@@ -174,7 +174,7 @@ namespace DravoTec.WinForms.Adornments
 				else if (this.effectArea != 100)
 					positions = new float[] { 0, this.effectArea / 100f, 1 };
 
-				if (floatsFactor != null)
+				if (floatsFactor != null && floatsFactor.Count != 0)
 				{
 					factors = new float[floatsFactor.Count];
 					floatsFactor.CopyTo(factors, 0);

@@ -116,15 +116,15 @@ namespace DravoTec.WinForms.Adornments
 			GraphicsEx gx = new GraphicsEx(g);
 
 			AdornmentInfo ai = new AdornmentInfo();
-			// Sets clrExternal only; Draw reads clrBack, which stays empty, so the colour comes
-			// from the host's ambient background.
+			// clrExternal is also the back colour: without a host there is no ambient one.
 			ai.clrExternal = clrExternal;
+			ai.clrBack = clrExternal;
 
 			PaintInfo pi = new PaintInfo();
 			pi.adornment = this;
 			pi.gx = gx;
 			
-			((IAdornment) this).Draw(AdornmentItem.BACKGROUND,
+			((IAdornment) this).Draw(AdornmentItem.Background,
 				gx, ref r, ref ai, ref pi);
 
 			// The Graphics reference is dropped afterwards; disposing it is left to the caller.

@@ -85,7 +85,7 @@ namespace DravoTec.WinForms.Adornments
 			IGraphicsEx gx, ref Rectangle r, ref AdornmentInfo info, ref PaintInfo paintInfo)
 		{
 			Color clrBack = info.clrBack;
-			if (clrBack.IsEmpty)
+			if (clrBack.IsEmpty && info.host != null)
 				clrBack = ((IAmbientDisplay) info.host.FrameAmbient).
 					GetElementColor(ElementColor.Background);
 			if (this.image == null)

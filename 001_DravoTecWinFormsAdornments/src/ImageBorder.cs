@@ -667,10 +667,10 @@ namespace DravoTec.WinForms.Adornments {
 			r.BackColor		= ai.clrBack;
 			r.ExternalColor	= ai.clrExternal;
 			r.TopLeft		= CornerPlacement.MiddleLeft2;
-			r.TopEdge		= CornerPlacement.MiddleCenter2;
+			r.TopEdge		= CornerPlacement.TopMiddle;
 			r.TopRight		= CornerPlacement.MiddleRight2;
 			r.BottomLeft	= CornerPlacement.TopCenter2;
-			r.BottomEdge	= CornerPlacement.Center2;
+			r.BottomEdge	= CornerPlacement.BottomMiddle;
 			r.BottomRight	= CornerPlacement.BottomCenter2;
 			r.LeftEdge		= CornerPlacement.Start;
 			r.RightEdge		= CornerPlacement.End;

@@ -146,7 +146,7 @@ namespace DravoTec.WinForms.Adornments
       PaintInfo pi = new PaintInfo();
       pi.adornment = this;
       pi.gx = gx;
-      ((IAdornment) this).Draw(AdornmentItem.adBounds, (IGraphicsEx) gx, ref r, ref ai, ref pi);
+      ((IAdornment) this).Draw(AdornmentItem.Default, (IGraphicsEx) gx, ref r, ref ai, ref pi);
       // The Graphics reference is cleared from the wrapper so the caller keeps sole ownership of
       // g.
       gx.Graphics = null;
@@ -164,10 +164,10 @@ namespace DravoTec.WinForms.Adornments
           colorS = ai.clrExternal;
         switch (item)
         {
-          case AdornmentItem.adBounds:
+          case AdornmentItem.Default:
             SimpleBorderCore.DrawEdge(gx, ref r, typeS, flagsS, colorS, false);
             break;
-          case AdornmentItem.adFrame:
+          case AdornmentItem.Margins:
           {
             // Scratch rectangle starts empty so CalcEdge leaves only the inset; negating its size
             // gives the edge thickness on each axis.
@@ -240,7 +240,7 @@ namespace DravoTec.WinForms.Adornments
             }
             break;
           }
-          case AdornmentItem.adInternal:
+          case AdornmentItem.Internal:
           {
             BorderCoreType typeOpposite = this.GetOppositeBorderType();
             // InternalOpposite draws only the opposite style. Otherwise a non-flat style gets the
@@ -260,7 +260,7 @@ namespace DravoTec.WinForms.Adornments
       // sets bNoBack, so it depends on this too.
       bool bPaintBack = ai.dockBorder == DockBorder.Internal && ai.clrBack != ai.clrExternal && ai.clrBack != Color.Transparent;
       if (!ai.bNoBack || (bPaintBack && ((int) pi.paintBar & 4) != 0))
-        AdornmentHelpers.PaintBackground(ref pi, ref r, pi.adornmentBack, ai.clrBack);
+        AdornmentHelpers.FillBackground(ref pi, ref r, pi.adornmentBack, ai.clrBack);
       // The edge has already changed r, so the caller must not adjust it again.
       return AdornmentFlags.adNoAdjustNeeded;
     }
@@ -275,10 +275,10 @@ namespace DravoTec.WinForms.Adornments
       Rectangle rectangle = r;
       // These Swap rules must match the ones in Draw's adFrame case, or the space reserved here
       // will differ from the space painted.
-      if (item == AdornmentItem.adFrame && (borderCoreType == (BorderCoreType.RaisedInner | BorderCoreType.SunkenOuter) || borderCoreType == (BorderCoreType.SunkenInner | BorderCoreType.RaisedOuter) || (borderCoreType & BorderCoreType.Flat) != 0))
+      if (item == AdornmentItem.Margins && (borderCoreType == (BorderCoreType.RaisedInner | BorderCoreType.SunkenOuter) || borderCoreType == (BorderCoreType.SunkenInner | BorderCoreType.RaisedOuter) || (borderCoreType & BorderCoreType.Flat) != 0))
         borderCoreFlag &= ~BorderCoreFlag.Swap;
       SimpleBorderCore.CalcEdge(ref r, borderCoreType, borderCoreFlag, true);
-      if (item == AdornmentItem.adFrame)
+      if (item == AdornmentItem.Margins)
       {
         // For Left and Top docks the inset must come only from the far side, so the origin is
         // restored and only the size shrinks.
@@ -287,14 +287,14 @@ namespace DravoTec.WinForms.Adornments
         else if (aType == DockArea.Top)
           r.Y = rectangle.Y;
       }
-      else if (item == AdornmentItem.adInternal && !FInternalOpposite && (borderCoreType & BorderCoreType.Flat) == 0)
+      else if (item == AdornmentItem.Internal && !FInternalOpposite && (borderCoreType & BorderCoreType.Flat) == 0)
         SimpleBorderCore.CalcEdge(ref r, borderCoreType, borderCoreFlag, true);
     }
 
     void IAdornment.GetInternalOffset(IAdornment adornment, DockArea ar, out int widthS, out int heightS)
     {
       // The returned flags are unused; the offset depends only on the border type and dock side.
-      this.CalcEdgeFlags(AdornmentItem.adFrame, ar);
+      this.CalcEdgeFlags(AdornmentItem.Margins, ar);
       BorderCoreType borderCoreType = this.GetCoreBorderType();
       // One pixel for each of the Outer and Inner layers present: Raised gives 2, Color or Dark
       // gives 1. The horizontal height is one less, so a Raised border gives 2 and 1.
@@ -323,7 +323,7 @@ namespace DravoTec.WinForms.Adornments
     /// </summary>
     private BorderCoreFlag CalcEdgeFlags(AdornmentItem item, DockArea ar)
     {
-      if (item != AdornmentItem.adFrame)
+      if (item != AdornmentItem.Margins)
         return BorderCoreFlag.Top | BorderCoreFlag.Left | BorderCoreFlag.Right | BorderCoreFlag.Bottom | BorderCoreFlag.Adjust;
       switch (ar)
       {

@@ -119,7 +119,7 @@ namespace DravoTec.WinForms.Adornments
 
 		void System.IDisposable.Dispose()
 		{
-			base.Dispose();
+			Dispose();
 		}
 
 		#endregion
