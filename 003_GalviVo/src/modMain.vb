@@ -158,5 +158,14 @@ Module modMain
         '-----------
         Return bValue
     End Function
+
+    ''' <summary>
+    ''' Returns the folder under the common application data (created if absent), ending with "\".
+    ''' </summary>
+    Friend Function DoesFolderExist(ByVal strFolder As String) As String
+        Dim strPath As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & strFolder
+        If Not Directory.Exists(strPath) Then Directory.CreateDirectory(strPath)
+        Return strPath & "\"
+    End Function
 #End Region
 End Module
