@@ -33,7 +33,7 @@ export MONO_IOMAP=all SOUND_OUT="$HOME/sound-out.raw"
 
 passed=0; failed=0; status=0
 for dll in $(find . -path '*/tests/*/bin/Debug/net48/*.Tests.dll' | sort); do
-  out=$(xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1); rc=$?
+  out=$(xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
   echo "$out"
   line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)
   if [ -z "$line" ]; then echo "no result from $dll"; status=1; continue; fi

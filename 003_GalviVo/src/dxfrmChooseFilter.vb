@@ -1,0 +1,16 @@
+''' <summary>
+''' Picks the band-pass (collar display) filter. The ids are those ApplyBandPassFilter knows.
+''' </summary>
+Public Class dxfrmChooseFilter
+
+    Private Sub sbtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtnOK.Click
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Hide()
+    End Sub
+
+    Private Sub sbtnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtnCancel.Click
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.Hide()
+    End Sub
+
+End Class

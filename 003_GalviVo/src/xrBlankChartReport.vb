@@ -1,0 +1,12 @@
+''' <summary>
+''' Print preview of a graph: an empty report that shows the pages drawn by the caller's
+''' PrintPage handler.
+''' </summary>
+Public Class xrBlankChartReport
+    Inherits DevExpress.XtraReports.UI.XtraReport
+
+    Public Sub New(ByVal doc As System.Drawing.Printing.PrintDocument)
+        MyBase.New(doc)
+    End Sub
+
+End Class
