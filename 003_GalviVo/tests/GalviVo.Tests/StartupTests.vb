@@ -3,12 +3,14 @@ Imports System.Windows.Forms
 Public Class StartupTests
 
     ''' <summary>
-    ''' Answers every modal window (message box or dialog) with Result, as a user would.
+    ''' Answers every modal window (message box or dialog) with Result, as a user would, noting its
+    ''' caption in Captions when given.
     ''' </summary>
-    Private Function Answering(ByVal Result As DialogResult) As Timer
+    Friend Shared Function Answering(ByVal Result As DialogResult, Optional ByVal Captions As Collections.Generic.List(Of String) = Nothing) As Timer
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If frm.Modal AndAlso Captions IsNot Nothing Then Captions.Add(frm.Text)
                                    If frm.Modal Then frm.DialogResult = Result
                                Next
                            End Sub
@@ -48,7 +50,7 @@ Public Class StartupTests
         Return dir
     End Function
 
-    Private Function ReadShot(ByVal FilePath As String) As ShotFileInfo_type
+    Friend Shared Function ReadShot(ByVal FilePath As String) As ShotFileInfo_type
         Dim msg As String = ""
         Dim shot As New ShotFileInfo_type
         ParseFileBytes(IsValidFileNRT(FilePath, msg), shot, False)
