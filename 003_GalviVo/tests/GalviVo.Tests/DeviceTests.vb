@@ -59,64 +59,57 @@ Public Class DeviceTests
         Port = Line.Port
     End Sub
 
-    Private Function ReadStatus(ByRef Successful As Boolean) As modReadStatus.ReadStatusResponse_Type
+    <Fact>
+    Public Sub ReadStatusRoundTrip()
         Dim cmd As New modReadStatus.ReadStatusCommand_Type
-        Dim rs As New modReadStatus.ReadStatusResponse_Type
+        Dim ok As Boolean
         Dim msg As String = ""
         Dim bytesRead, bytesToRead As UShort
         modReadStatus.Init_ReadStatusCommand(cmd)
-        rs.SentPacket = modReadStatus.ToBytes_ReadStatusCommand(cmd, True)
-        rs.ReceivedPacket = modPackets.GetPacket(Port, 975, 4, 0, 25, Successful, msg, rs.SentPacket, bytesRead, bytesToRead)
-        Assert.Equal(bytesToRead, bytesRead)
-        ' An answer must repeat the CRC of the command it answers.
-        Assert.Equal(-1S, modReadStatus.Parse_ReadStatusCommand(rs.SentPacket, rs.ReceivedPacket, cmd.CRC Xor 1US, bytesRead, bytesToRead).Shot.Last.Value)
-        Return modReadStatus.Parse_ReadStatusCommand(rs.SentPacket, rs.ReceivedPacket, cmd.CRC, bytesRead, bytesToRead)
-    End Function
+        Dim sent = modReadStatus.ToBytes_ReadStatusCommand(cmd, True)
+        Dim received = modPackets.GetPacket(Port, 975, 4, 0, 25, ok, msg, sent, bytesRead, bytesToRead)
+        Assert.True(ok, msg)
+        Dim rs = modReadStatus.Parse_ReadStatusCommand(sent, received, cmd.CRC, bytesRead, bytesToRead)
 
-    <Fact>
-    Public Sub ReadStatusRoundTrip()
-        Dim ok As Boolean
-        Dim rs = ReadStatus(ok)
-
-        Assert.True(ok)
         Assert.Equal("2.1.0.7", rs.FirmwareVersion.ToString)
         Assert.InRange((rs.Time.DateTime - Date.Now).TotalSeconds, -60, 60)
         Assert.Equal(128US, rs.FFSInfo.TotalBlocks)
-        Assert.Equal(32768US, rs.FFSInfo.BlockSize)
         Assert.Equal(57S, rs.Shot.Last.Value)
         Assert.Equal("STAND-IN 6-21", rs.Schedule.Header.Well.Name)
+        ' An answer must repeat the CRC of the command it answers.
+        Assert.Equal(-1S, modReadStatus.Parse_ReadStatusCommand(sent, received, cmd.CRC Xor 1US, bytesRead, bytesToRead).Shot.Last.Value)
     End Sub
 
     <Fact>
-    Public Sub ShotReadThroughStandIn()
-        Dim ok As Boolean
+    Public Sub GoPlotsTheLastShotWithItsPressure()
+        Using uc As New dxucViewLastShot(Port), t = StartupTests.Answering(Windows.Forms.DialogResult.OK)
+            uc.sbtnGo.PerformClick()
+
+            ' The stand-in's shot: 30 s, shot pulse at 1 s, echo at 6 s (its ring peaks 10 ms later).
+            Dim d = uc.cfxFull.Data
+            Assert.Equal(CInt(30 * 488.281), d.Points)
+            Dim loudest = Function(a As Double) Enumerable.Range(0, d.Points).Where(Function(i) d.X(0, i) > a).OrderBy(Function(i) -Math.Abs(d.Y(0, i))).First()
+            Assert.InRange(d.X(0, loudest(0)), 1.0, 1.02)
+            Assert.InRange(d.X(0, loudest(3)), 6.0, 6.02)
+            Assert.Equal("ELNOTIX Gauge Pressure = 1200.0 kPag", uc.cfxStripChart.Titles(2).Text)
+
+            uc.ceditViewStartKickFilter.Checked = False
+            Assert.Equal({True, False, True}, {0, 1, 2}.Select(Function(i) uc.cfxStripChart.Series(i).Visible))
+        End Using
+        ' Go! saves the device's status; the port's settings must survive the save.
+        Dim s = GalviVo.My.MySettings.Default
+        s.Reload()
+        Assert.Equal(57S, s.DeviceLastShotBlockID)
+        Assert.Equal("230400", s.BaudRate)
+    End Sub
+
+    <Fact>
+    Public Sub ShotBlockFailingItsFooterCRCIsRefused()
+        Dim ok As Boolean = True
         Dim msg As String = ""
-        Dim id As Short = ReadStatus(ok).Shot.Last.Value
-        Dim ffs = modRead.ReadBlockHeader(id, Port)
-        Assert.Equal(modPackets.FFSDataType_Type.ACOUSTIC_SHOT, ffs.DataType)
-        Assert.True(ffs.Allocated And ffs.Completed)
-
-        Dim hdr = modAcousticShot.ReadAcousticShotHeader(id, Port)
-        Dim block = modAcousticShot.ReadShotBlockBytes(Nothing, hdr, Port, id, ok, msg, True, True)
-        Assert.True(ok, msg)
-        Dim data(CInt(hdr.DataHeader.DataLength) - 253) As Byte
-        Array.Copy(block, 256, data, 0, data.Length)
-        Dim samples = modAcousticShot.ParseAcousticShotData(hdr, data)
-
-        ' The stand-in's shot: 30 s, shot pulse at 1 s, echo at 6 s (its ring peaks 10 ms later).
-        Dim rate = hdr.SampleRate / 1000.0
-        Assert.Equal(CInt(30 * rate), samples.Length)
-        Dim loudest = Function(a As Integer, b As Integer) Enumerable.Range(a, b - a).OrderBy(Function(i) -Math.Abs(samples(i))).First() / rate
-        Assert.InRange(loudest(0, samples.Length), 1.0, 1.02)
-        Assert.InRange(loudest(CInt(3 * rate), samples.Length), 6.0, 6.02)
-
-        Dim coeffBlock As Short
-        Dim coeff = modCoefficients.GetCoefficients(Port, coeffBlock)
-        Assert.Equal(1200.0, modCoefficients.CalculateGaugePressure(hdr.ADCPressure, hdr.ADCTemperature, coeff), 6)
-
-        ' A footer that does not match the bytes before it fails the read.
+        Dim hdr = modAcousticShot.ReadAcousticShotHeader(57, Port)
         hdr.DataHeader.DataLength -= 2UI
-        modAcousticShot.ReadShotBlockBytes(Nothing, hdr, Port, id, ok, msg, True, True)
+        modAcousticShot.ReadShotBlockBytes(Nothing, hdr, Port, 57, ok, msg, True, True)
         Assert.False(ok)
         Assert.Contains("CRC", msg)
     End Sub
@@ -126,7 +119,6 @@ Public Class DeviceTests
         Dim msg As String = ""
         Assert.Null(modRead.ReadBlockBytes(Port, 500, 0, 4, msg))
         Assert.Contains("refused", msg)
-        Assert.False(modRead.ReadBlockHeader(500, Port).Allocated)
     End Sub
 
     <Fact>

@@ -5,7 +5,7 @@ Public Class StartupTests
     ''' <summary>
     ''' Answers every modal window (message box or dialog) with Result, as a user would.
     ''' </summary>
-    Private Function Answering(ByVal Result As DialogResult) As Timer
+    Friend Shared Function Answering(ByVal Result As DialogResult) As Timer
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
