@@ -2,10 +2,14 @@ Namespace My
 
     Partial Friend NotInheritable Class MySettings
 
-        ' Mono writes a string setting that was never read as empty, so each setting is read before a save.
+        ''' <summary>
+        ''' Mono's settings provider saves a setting that was never read, or that still holds its
+        ''' default, as an empty value, which reads back as "" at the next start. Giving every
+        ''' value to itself before a save has each one written as it is.
+        ''' </summary>
         Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
             For Each p As System.Configuration.SettingsProperty In Me.Properties
-                Dim Value As Object = Me(p.Name)
+                Me(p.Name) = Me(p.Name)
             Next
         End Sub
 
