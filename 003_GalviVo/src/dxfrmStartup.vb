@@ -311,6 +311,7 @@ Public Class dxfrmStartup
             Dim AtmosphericPressure As Double = If(IsNumeric(.AVCalc_AtmosphericPressure), Val(.AVCalc_AtmosphericPressure), .AVCalc_SpecifiedAtmosphericPressure)
             Dim TempGradient As Double = .AVCalc_SpecifiedTemperatureGradient
             If .AVCalc_TemperatureGradientType = "Calculate" And .AVCalc_MPP > 0 Then TempGradient = (.AVCalc_BottomTemperature - .AVCalc_WellheadTemperature) / .AVCalc_MPP
+            TempGradient *= 0.54864   ' °C/m to the °F/ft MainCalcAVel takes
             Dim Specified As Boolean = (.AVCalc_CriticalProperties = "Specify")
             PerformAVelCalcs(Me, ShotData, GridView1, lcCurrentFolderPath.Text, AtmosphericPressure, TempGradient, .AVCalc_GasSpecificGravity,
                              If(Specified, .AVCalc_CriticalTemperature, 0), If(Specified, .AVCalc_CriticalPressure, 0), .AVCalc_AverageJointLength,

@@ -1,0 +1,62 @@
+Imports System.Windows.Forms
+
+Public Class ViewerTests
+
+    ''' <summary>
+    ''' Runs the main window's View Shot command on the focused row; once the viewer shows, Mark
+    ''' sets its markers and the chosen button (Accept or Cancel) closes it.
+    ''' </summary>
+    Private Sub ViewShot(ByVal Main As dxfrmStartup, ByVal Mark As Action(Of dxfrmViewShot), ByVal Accept As Boolean)
+        Using t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   Dim v = Application.OpenForms.OfType(Of dxfrmViewShot).FirstOrDefault()
+                                   If v Is Nothing OrElse Not v.Visible Then Return
+                                   t.Stop()
+                                   Mark(v)
+                                   If Accept Then v.bbiAccept.PerformClick() Else v.bbiCancel.PerformClick()
+                               End Sub
+            t.Start()
+            Main.bbiViewShot.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AcceptWritesMarkersToFileAndGridCancelWritesNothing()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(dir)
+        Dim file = Path.Combine(dir, "a.nrt")
+        TestFiles.WriteShot(file, TestFiles.MakeShot())
+        Dim original = IO.File.ReadAllBytes(file)
+        ' The markers as clicks leave them; choosing a marking mode recomputes return time and count.
+        Dim Mark = Sub(v As dxfrmViewShot)
+                       v.SignalTrace.DataStart = 250 : v.SignalTrace.FluidKick = 6000
+                       v.SignalTrace.StartTenCollarSpacing = 1000 : v.SignalTrace.EndTenCollarSpacing = 1270
+                       v.rgMarkingMode.EditValue = "Marking Mode = Pick Data Start"
+                   End Sub
+        Using f As New dxfrmStartup
+            f.Show()                                    ' as the program runs it: the viewer hides and shows it again
+            f.LoadFolder(dir)
+            f.GridView1.FocusedRowHandle = 0
+            Dim row = f.GridView1.GetDataRow(0)
+
+            ViewShot(f, Mark, False)
+            Assert.Equal(original, IO.File.ReadAllBytes(file))
+            Assert.Equal(0, CInt(row("FLUID KICK")))
+
+            ViewShot(f, Mark, True)
+            Dim msg = "", shot As New ShotFileInfo_type
+            ParseFileBytes(IsValidFileNRT(file, msg), shot, False)
+            With shot.AnalysisInfo
+                Assert.Equal({250, 6000, 1000, 1270}, {.DataStart, .FluidKick, .StartTenCollarSpacing, .EndTenCollarSpacing})
+                Assert.Equal(11.776, .ReturnTime)              ' 5750 samples at 488.281 per second
+                Assert.Equal(212.963, .FixedCalliperCount)     ' 5750 / 270 * 10
+                Assert.Equal({.DataStart, .FluidKick, .StartTenCollarSpacing, .EndTenCollarSpacing},
+                             {CInt(row("START OF DATA")), CInt(row("FLUID KICK")), CInt(row("TEN COLLAR SPACING START")), CInt(row("TEN COLLAR SPACING END"))})
+                Assert.Equal(.ReturnTime, CDbl(row("RETURN TIME (seconds)")))
+                Assert.Equal(.FixedCalliperCount, CDbl(row("FIXED CALLIPER COUNT")))
+            End With
+        End Using
+        Directory.Delete(dir, True)
+    End Sub
+
+End Class
