@@ -143,7 +143,7 @@ Public Class dxfrmStartup
     ''' Reads and parses one shot file (samples included, which a rewrite needs); False after telling
     ''' the user why the file cannot be read.
     ''' </summary>
-    Private Function ReadShotFile(ByVal strFileName As String, ByRef Shot As ShotFileInfo_type) As Boolean
+    Friend Shared Function ReadShotFile(ByVal strFileName As String, ByRef Shot As ShotFileInfo_type) As Boolean
         Dim strErrorMessage As String = ""
         Dim FileBytes() As Byte = IsValidFileNRT(strFileName, strErrorMessage)
         Shot.FileName = strFileName
@@ -155,13 +155,15 @@ Public Class dxfrmStartup
         Return False
     End Function
 
-    Private Sub WriteShotFile(ByVal Shot As ShotFileInfo_type)
+    Friend Shared Function WriteShotFile(ByVal Shot As ShotFileInfo_type) As Boolean
         Try
             My.Computer.FileSystem.WriteAllBytes(Shot.FileName, CreateBinaryFileBytesNRT(Shot.DeviceInfo, Shot.Coefficients, Shot.ShotHeader, Shot.JustShotDataBytes, Shot.DataSamples, True, Shot.AnalysisInfo, True, Shot.CalliperPoints), False)
+            Return True
         Catch ex As Exception
             XtraMessageBox.Show(String.Format("Unable to update file ({0})!", Shot.FileName) & vbCrLf & vbCrLf & ex.Message, "Update failed!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
         End Try
-    End Sub
+    End Function
 
 #End Region
 
@@ -217,6 +219,10 @@ Public Class dxfrmStartup
             .CurrentRow = rowIndex
             .PreviousRowRCC = NearestRowWithRCC(dr("DATE - TIME"), -1)
             .NextRowRCC = NearestRowWithRCC(dr("DATE - TIME"), 1)
+            ' The clone commands show only where there is a shot to clone from.
+            .bbiClonePrevious.Visibility = If(.PreviousRowRCC >= 0, DevExpress.XtraBars.BarItemVisibility.Always, DevExpress.XtraBars.BarItemVisibility.Never)
+            .bbiCloneNext.Visibility = If(.NextRowRCC >= 0, DevExpress.XtraBars.BarItemVisibility.Always, DevExpress.XtraBars.BarItemVisibility.Never)
+            .bbiCloneOther.Visibility = If(.PreviousRowRCC >= 0 Or .NextRowRCC >= 0, DevExpress.XtraBars.BarItemVisibility.Always, DevExpress.XtraBars.BarItemVisibility.Never)
             .DisplayCountingTraces(Shot.DataSamples, pf, Shot.ShotHeader)
             .ztbcZoomFactor.Value = CInt(My.Settings.RollingCalliperCount_ZoomFactor)
             pf.Close()
@@ -405,26 +411,26 @@ Public Class dxfrmStartup
 #Region "Graphs"
 
     Private Sub bbiGraphPressure_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGraphPressure.ItemClick
-        ShowGraph("Surface Pressure vs. Time", {"PRESSURE (kPag)", "MANUALLY ENTERED PRESSURE"})
+        ShowGraph("Surface Pressure vs. Time", {"PRESSURE (kPag)", "MANUALLY ENTERED PRESSURE"}, AddressOf DrawPressureGraph)
     End Sub
 
     Private Sub bbiGraphReturnTimes_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGraphReturnTimes.ItemClick
-        ShowGraph("Return Time vs. Time", {"RETURN TIME (seconds)"})
+        ShowGraph("Return Time vs. Time", {"RETURN TIME (seconds)"}, AddressOf DrawReturnTimesGraph)
     End Sub
 
     Private Sub bbiGraphFluidDepths_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGraphFluidDepths.ItemClick
-        ShowGraph("Fluid Depth vs. Time", {"FIXED CALLIPER COUNT", "ROLLING CALLIPER COUNT", "ACOUSTIC VELOCITY COUNT", "MANUALLY ENTERED COUNT"})
+        ShowGraph("Fluid Depth vs. Time", {"FIXED CALLIPER COUNT", "ROLLING CALLIPER COUNT", "ACOUSTIC VELOCITY COUNT", "MANUALLY ENTERED COUNT"}, AddressOf DrawFluidDepthsGraph)
     End Sub
 
     Private Sub bbiGraphPressuresAndReturnTimes_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGraphPressuresAndReturnTimes.ItemClick
-        ShowGraph("Surface Pressure and Return Time vs. Time", {"PRESSURE (kPag)", "MANUALLY ENTERED PRESSURE", "RETURN TIME (seconds)"})
+        ShowGraph("Surface Pressure and Return Time vs. Time", {"PRESSURE (kPag)", "MANUALLY ENTERED PRESSURE", "RETURN TIME (seconds)"}, AddressOf DrawPressuresAndReturnTimesGraph)
     End Sub
 
     Private Sub bbiGraphPressuresAndFluidDepths_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGraphPressuresAndFluidDepths.ItemClick
         Dim dlg As New dxfrmWhichCountAndPressure
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             ' The pressure choices are column names; the count choices are column names in mixed case.
-            ShowGraph("Surface Pressure and Fluid Depth vs. Time", {CStr(dlg.rgPressureType.EditValue), CStr(dlg.rgJointCountType.EditValue).ToUpper})
+            ShowGraph("Surface Pressure and Fluid Depth vs. Time", {CStr(dlg.rgPressureType.EditValue), CStr(dlg.rgJointCountType.EditValue).ToUpper}, AddressOf DrawPressuresAndFluidDepthsGraph)
         End If
         dlg.Close()
         dlg.Dispose()
@@ -433,21 +439,22 @@ Public Class dxfrmStartup
     Private Sub bbiGraphReturnTimesAndFluidDepths_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGraphReturnTimesAndFluidDepths.ItemClick
         Dim dlg As New dxfrmWhichJointCount
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            ShowGraph("Return Time and Fluid Depth vs. Time", {"RETURN TIME (seconds)", CStr(dlg.rgJointCountType.EditValue).ToUpper})
+            ShowGraph("Return Time and Fluid Depth vs. Time", {"RETURN TIME (seconds)", CStr(dlg.rgJointCountType.EditValue).ToUpper}, AddressOf DrawReturnTimesAndFluidDepthsGraph)
         End If
         dlg.Close()
         dlg.Dispose()
     End Sub
 
     Private Sub bbiGraphTemperaturesAndPressures_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGraphTemperaturesAndPressures.ItemClick
-        ShowGraph("Temperature and Surface Pressure vs. Time", {"TEMPERATURE (Celsius)", "PRESSURE (kPag)", "MANUALLY ENTERED PRESSURE"})
+        ShowGraph("Temperature and Surface Pressure vs. Time", {"TEMPERATURE (Celsius)", "PRESSURE (kPag)", "MANUALLY ENTERED PRESSURE"}, AddressOf DrawTemperaturesAndPressuresGraph)
     End Sub
 
     ''' <summary>
-    ''' Opens the graph of the SELECTED rows. Its series are the given grid columns, in order; their
-    ''' names are the labels of the graph's series check boxes.
+    ''' Opens the graph of the SELECTED rows, drawn by Draw. Its series are the given grid columns, in
+    ''' order; their names are the labels of the graph's series check boxes.
     ''' </summary>
-    Private Sub ShowGraph(ByVal strTitle As String, ByVal SeriesColumns() As String)
+    Private Sub ShowGraph(ByVal strTitle As String, ByVal SeriesColumns() As String,
+                          ByVal Draw As Action(Of DravoTec.WinForms.Chart, DevExpress.XtraGrid.Views.Grid.GridView, Integer, DateTime, String, String, String, PictureBox, DevExpress.Utils.ImageCollection, dxfrmGraph))
         Dim TotalShots As Integer = 0
         Dim FirstShot As DateTime = Now
         For i As Integer = 0 To GridView1.DataRowCount - 1
@@ -465,22 +472,7 @@ Public Class dxfrmStartup
         End If
 
         Dim frm As New dxfrmGraph(Me, GridView1, ShotData, FirstShot, TotalShots, CShort(SeriesColumns.Length), SeriesColumns, strTitle)
-        Select Case strTitle
-            Case "Surface Pressure vs. Time"
-                DrawPressureGraph(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
-            Case "Return Time vs. Time"
-                DrawReturnTimesGraph(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
-            Case "Fluid Depth vs. Time"
-                DrawFluidDepthsGraph(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
-            Case "Surface Pressure and Return Time vs. Time"
-                DrawPressuresAndReturnTimesGraph(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
-            Case "Surface Pressure and Fluid Depth vs. Time"
-                DrawPressuresAndFluidDepthsGraph(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
-            Case "Return Time and Fluid Depth vs. Time"
-                DrawReturnTimesAndFluidDepthsGraph(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
-            Case "Temperature and Surface Pressure vs. Time"
-                DrawTemperaturesAndPressuresGraph(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
-        End Select
+        Draw(frm.cfxGraph, GridView1, TotalShots, FirstShot, strTitle, "", "", frm.picGraph, frm.imagesGraphs, frm)
         frm.ShowDialog(Me)
         frm.Close()
         frm.Dispose()

@@ -1,7 +1,6 @@
 Option Explicit On
 
 Imports DravoTec.WinForms
-Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid.Views.Grid
 
 ''' <summary>
@@ -119,26 +118,10 @@ Module modGraphs
         Dim Row As DataRow = gv.GetDataRow(RowHandle)
         If Not UseValue Then Value = Row.Item(FromColumn)
 
-        Dim ShotFileInfo As ShotFileInfo_type = Nothing
-        ShotFileInfo.FileName = strFilePath
-        Dim strErrorMessage As String = ""
-        Dim FileBytes() As Byte = modShotFile.IsValidFileNRT(strFilePath, strErrorMessage)
-        If FileBytes Is Nothing OrElse FileBytes.Length = 0 OrElse strErrorMessage.Length > 0 Then
-            XtraMessageBox.Show(strErrorMessage, String.Format("{0} - Problem opening data file!", strFilePath), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Exit Sub
-        End If
-        modShotFile.ParseFileBytes(FileBytes, ShotFileInfo, True)
-        If ToColumn = MEP Then ShotFileInfo.AnalysisInfo.ManuallyEnteredPressure = Value Else ShotFileInfo.AnalysisInfo.ManuallyEnteredCount = Value
-
-        Try
-            FileBytes = modBinaryFunctions.CreateBinaryFileBytesNRT(ShotFileInfo.DeviceInfo, ShotFileInfo.Coefficients, ShotFileInfo.ShotHeader,
-                                                                    ShotFileInfo.JustShotDataBytes, ShotFileInfo.DataSamples, True,
-                                                                    ShotFileInfo.AnalysisInfo, True, ShotFileInfo.CalliperPoints)
-            My.Computer.FileSystem.WriteAllBytes(strFilePath, FileBytes, False)
-            Row.Item(ToColumn) = Value
-        Catch ex As Exception
-            XtraMessageBox.Show(String.Format("Unable to update file ({0})!", strFilePath) & vbCrLf & vbCrLf & ex.Message, "Update failed!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        End Try
+        Dim Shot As New ShotFileInfo_type
+        If Not dxfrmStartup.ReadShotFile(strFilePath, Shot) Then Exit Sub
+        If ToColumn = MEP Then Shot.AnalysisInfo.ManuallyEnteredPressure = Value Else Shot.AnalysisInfo.ManuallyEnteredCount = Value
+        If dxfrmStartup.WriteShotFile(Shot) Then Row.Item(ToColumn) = Value
     End Sub
 
     ''' <summary>

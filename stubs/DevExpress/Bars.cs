@@ -96,7 +96,8 @@ namespace DevExpress.XtraBars
         public int LargeImageIndex { get; set; } = -1;
         public BarItemPaintStyle PaintStyle { get; set; }
         public BarItemLinkAlignment Alignment { get; set; }
-        public BarItemVisibility Visibility { get; set; }
+        BarItemVisibility visibility;
+        public BarItemVisibility Visibility { get => visibility; set { visibility = value; Update(); } }
         public string Caption { get => caption; set { caption = value; Update(); } }
         public bool Enabled { get => enabled; set { enabled = value; Update(); } }
         public event EventHandler<ItemClickEventArgs> ItemClick;
@@ -117,17 +118,24 @@ namespace DevExpress.XtraBars
                 v.Text = caption;
                 v.ToolTipText = Hint;
                 v.Enabled = enabled;
+                v.Visible = visibility != BarItemVisibility.Never;
             }
         }
 
         internal static ToolStripItem[] Views(List<LinkPersistInfo> links, bool inMenu)
         {
             var list = new List<ToolStripItem>();
-            foreach (var l in links.Where(l => l.Item.Visibility != BarItemVisibility.Never))
+            foreach (var l in links)
             {
                 var v = l.Item.CreateView(inMenu);
                 if (l.Item.Alignment == BarItemLinkAlignment.Right) v.Alignment = ToolStripItemAlignment.Right;
-                if (l.BeginGroup && list.Count > 0) list.Add(new ToolStripSeparator { Alignment = v.Alignment });
+                if (l.BeginGroup && list.Count > 0)
+                {
+                    // The separator shows and hides with its item.
+                    var sep = new ToolStripSeparator { Alignment = v.Alignment };
+                    l.Item.views.Add(sep);
+                    list.Add(sep);
+                }
                 l.Item.views.Add(v);
                 l.Item.Update();
                 list.Add(v);

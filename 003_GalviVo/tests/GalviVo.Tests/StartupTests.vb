@@ -36,7 +36,7 @@ Public Class StartupTests
         End Using
     End Sub
 
-    Private Function FolderWithShots() As String
+    Friend Shared Function FolderWithShots() As String
         Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
         Directory.CreateDirectory(dir)
         Dim a = TestFiles.MakeShot()
@@ -48,7 +48,7 @@ Public Class StartupTests
         Return dir
     End Function
 
-    Private Function ReadShot(ByVal FilePath As String) As ShotFileInfo_type
+    Friend Shared Function ReadShot(ByVal FilePath As String) As ShotFileInfo_type
         Dim msg As String = ""
         Dim shot As New ShotFileInfo_type
         ParseFileBytes(IsValidFileNRT(FilePath, msg), shot, False)
