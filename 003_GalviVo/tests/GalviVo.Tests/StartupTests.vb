@@ -38,7 +38,7 @@ Public Class StartupTests
         End Using
     End Sub
 
-    Private Function FolderWithShots() As String
+    Friend Shared Function FolderWithShots() As String
         Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
         Directory.CreateDirectory(dir)
         Dim a = TestFiles.MakeShot()
