@@ -10,17 +10,4 @@ Namespace My
             If Not IsApplicationAuthorized() Then e.Cancel = True
         End Sub
     End Class
-
-    Partial Friend NotInheritable Class MySettings
-
-        ''' <summary>
-        ''' Under Mono a save writes only the settings read so far, and every other one reads back
-        ''' empty afterwards: reading them all first keeps their values.
-        ''' </summary>
-        Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
-            For Each p As System.Configuration.SettingsProperty In Properties
-                Dim Value As Object = Me(p.Name)
-            Next
-        End Sub
-    End Class
 End Namespace
