@@ -5,16 +5,21 @@
 set -u
 cd "$(dirname "$0")"
 root=$(pwd)
+export PATH="$PATH:/usr/sbin:/sbin"
 
 need=""
-for c in mono xvfb-run socat gcc; do command -v $c >/dev/null 2>&1 || need=yes; done
+for c in mono xvfb-run socat gcc cupsd; do command -v $c >/dev/null 2>&1 || need=yes; done
 [ -e /usr/lib/mono/4.5/Facades/System.Runtime.dll ] || need=yes
 if [ -n "$need" ]; then
   apt-get update >/dev/null && DEBIAN_FRONTEND=noninteractive apt-get install -y mono-devel \
     libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-system-configuration4.0-cil \
-    libmono-system-xml-linq4.0-cil libmono-system-runtime4.0-cil libgdiplus libasound2 xvfb xauth socat gcc \
+    libmono-system-xml-linq4.0-cil libmono-system-runtime4.0-cil libgdiplus libasound2 xvfb xauth socat gcc cups cups-pdf \
     >/dev/null || { echo "install failed"; exit 1; }
 fi
+
+# The printer's stand-in: a CUPS queue that prints to PDF, so that print previews have a printer.
+pgrep -x cupsd >/dev/null || cupsd
+lpstat -d 2>/dev/null | grep -q PDF || { lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E && lpadmin -d PDF; } >/dev/null 2>&1
 
 # The serial line's stand-in needs the modem-line shim (stubs/ptyshim).
 if [ -f stubs/ptyshim/ptyshim.c ]; then
