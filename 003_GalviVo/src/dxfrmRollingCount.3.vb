@@ -94,6 +94,7 @@ Partial Public Class dxfrmRollingCount
         End If
 
         ev.HasMorePages = m_row < m_rowCount    ' Stop printing once all are printed
+        m_firstPage = Not ev.HasMorePages       ' a later print (the preview's Print button) starts again
     End Sub
 
     Private Sub InitData()

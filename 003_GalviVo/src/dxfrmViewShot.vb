@@ -1107,6 +1107,7 @@ Public Class dxfrmViewShot
         End If
 
         ev.HasMorePages = (m_row < m_rowCount)
+        m_firstPage = Not ev.HasMorePages       ' a later print (the preview's Print button) starts again
 
 
     End Sub

@@ -169,6 +169,10 @@ namespace DevExpress.XtraReports.UI
 
         public void ShowPreviewDialog()
         {
+            // Mono's preview draws each page on a bitmap of the paper's upright size: a landscape page is
+            // given as upright paper of the turned size.
+            PageSettings ps = Document.DefaultPageSettings;
+            if (ps.Landscape) { ps.PaperSize = new PaperSize(ps.PaperSize.PaperName, ps.PaperSize.Height, ps.PaperSize.Width); ps.Landscape = false; }
             using (var d = new PrintPreviewDialog { Document = Document, WindowState = FormWindowState.Maximized })
                 d.ShowDialog();
         }

@@ -10,7 +10,7 @@ Public Class BatchKicksAndGraphTests
     ''' Runs Act once on the first modal window of type T, as a user would act on it: once the
     ''' window waits for the user, not while it is still loading (ticks inside its DoEvents).
     ''' </summary>
-    Private Shared Function Acting(Of T As Form)(ByVal Act As Action(Of T)) As Timer
+    Friend Shared Function Acting(Of T As Form)(ByVal Act As Action(Of T)) As Timer
         Dim tm As New Timer With {.Interval = 300}
         AddHandler tm.Tick, Sub()
                                 Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)

@@ -6,7 +6,7 @@ Public Class ViewerTests
     ''' Runs the main window's View Shot command on the focused row; once the viewer shows, Mark
     ''' sets its markers and the chosen button (Accept or Cancel) closes it.
     ''' </summary>
-    Private Sub ViewShot(ByVal Main As dxfrmStartup, ByVal Mark As Action(Of dxfrmViewShot), ByVal Accept As Boolean)
+    Friend Shared Sub ViewShot(ByVal Main As dxfrmStartup, ByVal Mark As Action(Of dxfrmViewShot), ByVal Accept As Boolean)
         Using t As New Timer With {.Interval = 300}
             AddHandler t.Tick, Sub()
                                    Dim v = Application.OpenForms.OfType(Of dxfrmViewShot).FirstOrDefault()
@@ -57,6 +57,27 @@ Public Class ViewerTests
             End With
         End Using
         Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
+    Public Sub ClickInPickFluidKickModeMarksTheSampleUnderThePixel()
+        Dim dir = StartupTests.FolderWithShots()
+        Dim Expected, Marked As Integer
+        Using f As New dxfrmStartup
+            f.Show()
+            f.LoadFolder(dir)
+            f.GridView1.FocusedRowHandle = 0            ' b.nrt, its kick found at the echo
+            ViewShot(f, Sub(v)
+                            v.rgMarkingMode.EditValue = "Marking Mode = Pick Fluid Kick"
+                            Dim c = CType(v.Controls.Find("cfxStripChart", True)(0), DravoTec.WinForms.Chart), x = c.Width \ 3
+                            Expected = CInt(c.AxisX.PixelToValue(x) * v.ShotSampleRate)
+                            GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                                .Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, c.Height \ 2, 0)})
+                            Marked = v.SignalTrace.FluidKick
+                        End Sub, False)
+        End Using
+        Directory.Delete(dir, True)
+        Assert.Equal(Expected, Marked)
     End Sub
 
 End Class
