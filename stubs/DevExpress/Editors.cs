@@ -150,6 +150,11 @@ namespace DevExpress.XtraEditors
             Appearance.ApplyTo(this);
             TextAlign = Appearance.Alignment(TextAlign);
         }
+
+        // Mono draws no line of a label that is shorter than the line, and its fonts are taller than the
+        // designers' 13 px: a label keeps at least the height of one line.
+        protected override void SetBoundsCore(int x, int y, int width, int height, BoundsSpecified specified)
+            => base.SetBoundsCore(x, y, width, Math.Max(height, PreferredHeight), specified);
     }
 
     // Text is the caption (Properties.Caption), EditValue the checked state.
