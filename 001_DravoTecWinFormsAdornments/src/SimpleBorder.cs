@@ -273,7 +273,7 @@ namespace DravoTec.WinForms.Adornments
       BorderCoreFlag borderCoreFlag = this.CalcEdgeFlags(item, aType);
       BorderCoreType borderCoreType = this.GetCoreBorderType();
       Rectangle rectangle = r;
-      // These Swap rules must match the ones in Draw's adFrame case, or the space reserved here
+      // These Swap rules must match the ones in Draw's Margins case, or the space reserved here
       // will differ from the space painted.
       if (item == AdornmentItem.Margins && (borderCoreType == (BorderCoreType.RaisedInner | BorderCoreType.SunkenOuter) || borderCoreType == (BorderCoreType.SunkenInner | BorderCoreType.RaisedOuter) || (borderCoreType & BorderCoreType.Flat) != 0))
         borderCoreFlag &= ~BorderCoreFlag.Swap;

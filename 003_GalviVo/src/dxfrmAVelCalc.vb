@@ -28,12 +28,9 @@ Public Class dxfrmAVelCalc
         Dim WellheadTemperature As Double = Convert.ToDouble(seditWellheadTemperature.EditValue)
         Depth = -999.0F
         If TravelTime <= 0.0 Then Return 0.0
+        Dim AtmosphericPressure, TempGradient As Double
+        AVCalcSettings(WellheadTemperature, AtmosphericPressure, TempGradient)
         With My.Settings
-            ' The same reading of the settings as the batch command of the main window.
-            Dim AtmosphericPressure As Double = If(IsNumeric(.AVCalc_AtmosphericPressure), Val(.AVCalc_AtmosphericPressure), .AVCalc_SpecifiedAtmosphericPressure)
-            Dim TempGradient As Double = .AVCalc_SpecifiedTemperatureGradient
-            If .AVCalc_TemperatureGradientType = "Calculate" And .AVCalc_MPP > 0 Then TempGradient = (.AVCalc_BottomTemperature - WellheadTemperature) / .AVCalc_MPP
-            TempGradient *= 0.54864   ' °C/m to the °F/ft MainCalcAVel takes
             Dim Specified As Boolean = (.AVCalc_CriticalProperties = "Specify")
             Depth = modCalcs.MainCalcAVel(AtmosphericPressure, WellheadTemperature, Math.Round(Convert.ToDouble(seditWellheadPressure.EditValue), 2), TempGradient,
                                           Convert.ToDouble(seditGasSpecificGravity.EditValue), If(Specified, .AVCalc_CriticalPressure, 0), If(Specified, .AVCalc_CriticalTemperature, 0), TravelTime)

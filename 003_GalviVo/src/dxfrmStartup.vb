@@ -310,14 +310,10 @@ Public Class dxfrmStartup
     Private Sub bbiAVelCounts_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiAVelCounts.ItemClick
         Dim dlgResult As DialogResult = XtraMessageBox.Show("Use the Manually Entered Pressure, where a shot has one, instead of its gauge pressure?", "Acoustic Velocity Count Calculations", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        Dim AtmosphericPressure, TempGradient As Double
+        AVCalcSettings(My.Settings.AVCalc_WellheadTemperature, AtmosphericPressure, TempGradient)
         With My.Settings
-            ' A numeric AVCalc_AtmosphericPressure is the pressure itself; any other choice means
-            ' the specified one. Likewise the gradient and critical properties are either
-            ' specified or left to be calculated (gradient from the bottom temperature at MPP).
-            Dim AtmosphericPressure As Double = If(IsNumeric(.AVCalc_AtmosphericPressure), Val(.AVCalc_AtmosphericPressure), .AVCalc_SpecifiedAtmosphericPressure)
-            Dim TempGradient As Double = .AVCalc_SpecifiedTemperatureGradient
-            If .AVCalc_TemperatureGradientType = "Calculate" And .AVCalc_MPP > 0 Then TempGradient = (.AVCalc_BottomTemperature - .AVCalc_WellheadTemperature) / .AVCalc_MPP
-            TempGradient *= 0.54864   ' °C/m to the °F/ft MainCalcAVel takes
+            ' The critical properties are either specified or left to MainCalcAVel to calculate.
             Dim Specified As Boolean = (.AVCalc_CriticalProperties = "Specify")
             PerformAVelCalcs(Me, ShotData, GridView1, lcCurrentFolderPath.Text, AtmosphericPressure, TempGradient, .AVCalc_GasSpecificGravity,
                              If(Specified, .AVCalc_CriticalTemperature, 0), If(Specified, .AVCalc_CriticalPressure, 0), .AVCalc_AverageJointLength,

@@ -104,10 +104,7 @@ Module modAcousticShot
     ''' <summary>
     ''' Decodes the shot data (the device's segment data) into samples by the header's
     ''' CompressionMethod:
-    '''   0 = none: one little-endian Int16 per sample;
-    '''   1 = delta: segments of cstShotSegmentBytes (the last may be shorter), each a little-endian
-    '''       Int16 first sample, then one signed byte per further sample giving its difference
-    '''       from the sample before.
+    '''   0 = none: one little-endian Int16 per sample.
     ''' Returns Nothing when there are no samples or the method is unknown.
     ''' </summary>
     Function ParseAcousticShotData(ByVal ShotHeader As ShotHeader_Type, ByVal ShotDataBytes() As Byte) As Integer()
@@ -118,16 +115,6 @@ Module modAcousticShot
             Case 0
                 For i As Integer = 0 To ShotDataBytes.Length - 2 Step 2
                     Samples.Add(BitConverter.ToInt16(ShotDataBytes, i))
-                Next
-            Case 1
-                For s As Integer = 0 To ShotDataBytes.Length - 2 Step cstShotSegmentBytes
-                    Dim Value As Integer = BitConverter.ToInt16(ShotDataBytes, s)
-                    Samples.Add(Value)
-                    For i As Integer = s + 2 To Math.Min(s + cstShotSegmentBytes, ShotDataBytes.Length) - 1
-                        ' (b Xor 128) - 128 reads the byte as signed: 255 is -1.
-                        Value += (ShotDataBytes(i) Xor &H80) - &H80
-                        Samples.Add(Value)
-                    Next
                 Next
             Case Else
                 Return Nothing

@@ -40,4 +40,19 @@ Module modCalcs
         Return -999
     End Function
 
+    ''' <summary>
+    ''' The atmospheric pressure and the temperature gradient in °F/ft that the AVCalc_* settings give: a
+    ''' numeric AVCalc_AtmosphericPressure is the pressure itself, any other choice the specified one; the
+    ''' gradient is the specified one or, with "Calculate", from WellheadTemperature to the bottom
+    ''' temperature at MPP, both in °C per metre.
+    ''' </summary>
+    Friend Sub AVCalcSettings(ByVal WellheadTemperature As Double, ByRef AtmosphericPressure As Double, ByRef TempGradientImperial As Double)
+        With My.Settings
+            AtmosphericPressure = If(IsNumeric(.AVCalc_AtmosphericPressure), Val(.AVCalc_AtmosphericPressure), .AVCalc_SpecifiedAtmosphericPressure)
+            TempGradientImperial = .AVCalc_SpecifiedTemperatureGradient
+            If .AVCalc_TemperatureGradientType = "Calculate" And .AVCalc_MPP > 0 Then TempGradientImperial = (.AVCalc_BottomTemperature - WellheadTemperature) / .AVCalc_MPP
+            TempGradientImperial *= 0.54864   ' °C/m to °F/ft
+        End With
+    End Sub
+
 End Module

@@ -135,13 +135,6 @@ namespace DevExpress.XtraGrid.Views.Base
 {
     public class FocusedRowChangedEventArgs : EventArgs
     {
-        public FocusedRowChangedEventArgs(int prevFocusedRowHandle, int focusedRowHandle)
-        {
-            PrevFocusedRowHandle = prevFocusedRowHandle;
-            FocusedRowHandle = focusedRowHandle;
-        }
-        public int PrevFocusedRowHandle { get; }
-        public int FocusedRowHandle { get; }
     }
 
     public abstract class BaseView : Component, ISupportInitialize
@@ -229,7 +222,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         int focused = InvalidRowHandle, locks;
         DataRow focusedRow;
         bool pushing;
-        string filter = "";
 
         public GridView() { }
         public GridView(GridControl grid) { GridControl = grid; }
@@ -270,13 +262,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public void MovePrev() { if (focused > 0) SetFocus(focused - 1); }
         public void DeleteRow(int rowHandle) { if (IsDataRow(rowHandle)) Data[rowHandle].Row.Delete(); }
 
-        // A DataView filter expression, e.g. "[SELECTED] = True".
-        public string ActiveFilterString
-        {
-            get => filter;
-            set { filter = value ?? ""; if (Data != null) Data.RowFilter = filter; }
-        }
-
         public override void BeginInit() => BeginDataUpdate();
         public override void EndInit() => EndDataUpdate();
         public void BeginDataUpdate() => locks++;
@@ -306,10 +291,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             if (Data != null) Data.ListChanged -= OnListChanged;
             Data = source is DataTable t ? new DataView(t) : source as DataView;
             if (Data != null)
-            {
-                Data.RowFilter = filter;
                 Data.ListChanged += OnListChanged;
-            }
             if (Data != null && Columns.Count == 0) PopulateColumns();
             else { ApplySort(); GridControl?.Show(this); }
             Sync();
@@ -354,11 +336,10 @@ namespace DevExpress.XtraGrid.Views.Grid
         {
             var row = GetDataRow(h);
             if (h == focused && row == focusedRow) { PushFocus(); return; }
-            int prev = focused;
             focused = h;
             focusedRow = row;
             PushFocus();
-            FocusedRowChanged?.Invoke(this, new FocusedRowChangedEventArgs(prev, h));
+            FocusedRowChanged?.Invoke(this, new FocusedRowChangedEventArgs());
         }
 
         // The user moved the grid's current row.

@@ -60,15 +60,6 @@ Public Class ShotFileTests
     End Sub
 
     <Fact>
-    Public Sub DeltaCodedSamplesDecode()
-        Dim hdr As New ShotHeader_Type
-        hdr.DataHeader.CompressionMethod = 1
-        Assert.Equal({1000, 1001, 999, 871}, ParseAcousticShotData(hdr, {&HE8, &H3, 1, &HFE, &H80}))
-        hdr.DataHeader.CompressionMethod = 7
-        Assert.Null(ParseAcousticShotData(hdr, {1, 2}))
-    End Sub
-
-    <Fact>
     Public Sub PressureAndTemperatureFollowTheCoefficients()
         Dim c As New CalibrationCoeffients_Type
         c.a0 = 1 : c.a1 = 0.5 : c.b0 = 2 : c.c1 = 0.25 : c.f0 = 0.001

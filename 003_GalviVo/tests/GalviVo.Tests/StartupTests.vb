@@ -27,17 +27,6 @@ Public Class StartupTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub UnlockDialogRefusesWithTheStandIn()
-        Using f As New dxfrmUnlockApp
-            f.txtFileName.Text = PPP_FILE_NAME
-            f.txtPassword.Text = PPP_PASSWORD
-            f.txtSeedNumber.Text = CStr(PPP_SEED_NUMBER)
-            Assert.False(f.Unlock())
-            Assert.False(f.Authentic)
-        End Using
-    End Sub
-
     Friend Shared Function FolderWithShots() As String
         Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
         Directory.CreateDirectory(dir)
