@@ -18,12 +18,7 @@ Public Class dxfrmPressureSmoothing
         InitializeComponent()
 
         Me.FirstShot = firstShot
-        Dim MainTitle As New TitleDockable
-        MainTitle.Text = String.Format("{0} ({1}) - {2}, {3:###,##0} shot(s)", wellName, UWI, group, count)
-        cfxSmoothing.Titles.Clear()
-        cfxSmoothing.Titles.Add(MainTitle)
-        MainTitle.Font = New Font(MainTitle.Font, FontStyle.Bold)
-        MainTitle.Dock = DockArea.Top
+        SetTitles(cfxSmoothing, {String.Format("{0} ({1}) - {2}, {3:###,##0} shot(s)", wellName, UWI, group, count)})
         cfxSmoothing.AxisX.Title.Text = String.Format("Hours since {0:yyyy-MMM-dd HH:mm:ss}", firstShot)
 
         With My.Settings

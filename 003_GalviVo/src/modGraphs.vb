@@ -80,18 +80,25 @@ Module modGraphs
                 .AxisY.Max = Highest + Margin
             End If
             .AxisY.Title.Text = YTitle
-            .Titles.Clear()
-            For Each strTitle As String In Titles
-                If strTitle <> "" Then
-                    Dim td As New TitleDockable
-                    td.Text = strTitle
-                    .Titles.Add(td)
-                    td.Font = New Font(td.Font, FontStyle.Bold)
-                    td.Dock = DockArea.Top
-                End If
-            Next
         End With
+        SetTitles(cfx, Titles)
         If ImageIndex < images.Images.Count Then pic.Image = images.Images(ImageIndex)
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the chart's titles with the given non-empty texts, bold and docked at the top.
+    ''' </summary>
+    Friend Sub SetTitles(ByVal cfx As Chart, ByVal Titles() As String)
+        cfx.Titles.Clear()
+        For Each strTitle As String In Titles
+            If strTitle <> "" Then
+                Dim td As New TitleDockable
+                td.Text = strTitle
+                cfx.Titles.Add(td)
+                td.Font = New Font(td.Font, FontStyle.Bold)
+                td.Dock = DockArea.Top
+            End If
+        Next
     End Sub
 
     ''' <summary>

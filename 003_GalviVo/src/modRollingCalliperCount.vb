@@ -50,16 +50,7 @@ Module modRollingCalliperCount
                 .Data.Y(1, i) = SignalTrace.CollarFilteredData(i)
                 .Data.Y(2, i) = SignalTrace.PeaksOnlyData(i)
             Next i
-            .Titles.Clear()
-            For Each strTitle As String In {strUWI, String.Format("{0:yyyy-MMM-dd  HH:mm:ss}", ShotDateTime), strNotes}
-                If strTitle <> "" Then
-                    Dim Title As New TitleDockable
-                    Title.Text = strTitle
-                    .Titles.Add(Title)
-                    Title.Font = New Font(Title.Font, FontStyle.Bold)
-                    Title.Dock = DockArea.Top
-                End If
-            Next
+            SetTitles(thisChart, {strUWI, String.Format("{0:yyyy-MMM-dd  HH:mm:ss}", ShotDateTime), strNotes})
             .AxisY.Min = -1 * (CDbl(2 ^ 15 - 1))
             .AxisY.Max = CInt(2 ^ 15 - 1)
         End With
