@@ -184,12 +184,12 @@ Public Class dxfrmViewShot
         lcStartTime.Text = "Data Start @ " & String.Format("{0:0.0###}", (SignalTrace.DataStart / ShotSampleRate))
         lcKickTime.Text = "Fluid Kick @ " & String.Format("{0:0.0###}", (SignalTrace.FluidKick / ShotSampleRate))
 
-        ' ReturnTime is stored only when the kick is after the start. Otherwise the previous value
-        ' is kept and only the label shows zero.
+        ' ReturnTime is the kick's time after the start; a kick not after the start gives zero.
         If SignalTrace.FluidKick > SignalTrace.DataStart Then
             SignalTrace.ReturnTime = (SignalTrace.FluidKick - SignalTrace.DataStart) / ShotSampleRate
             lcReturnTime.Text = "Return Time = " & String.Format("{0:0.0###}", (SignalTrace.ReturnTime)) & " second(s)"
         Else
+            SignalTrace.ReturnTime = 0.0
             lcReturnTime.Text = "Return Time = 0.0 second(s)"
         End If
 
