@@ -146,14 +146,18 @@ public class AdornmentTests
 	}
 
 	[Fact]
-	public void ImageBorderPaintsItsPredefinedType()
+	public void ImageBorderPaintsEveryPredefinedType()
 	{
-		ImageBorder ib = new ImageBorder(ImageBorderType.LinearDiagonalDown, Color.Red);
-		Bitmap bmp = Paint(40, 30, (g, r) => ib.Draw(g, r, Color.White));
-		foreach (Point p in new Point[] { new Point(1, 1), new Point(20, 2), new Point(38, 15), new Point(20, 28), new Point(1, 15) })
-			Near(255, 0, 0, bmp.GetPixel(p.X, p.Y));
-		Near(255, 255, 255, bmp.GetPixel(20, 15));
-		Near(255, 255, 255, bmp.GetPixel(5, 5));
+		Paint(40, 30, (g, r) => new ImageBorder().Draw(g, r, Color.White));
+		foreach (ImageBorderType t in Enum.GetValues(typeof(ImageBorderType)))
+		{
+			ImageBorder ib = new ImageBorder(t, Color.Red);
+			Bitmap bmp = Paint(40, 30, (g, r) => ib.Draw(g, r, Color.White));
+			foreach (Point p in new Point[] { new Point(1, 1), new Point(20, 2), new Point(38, 15), new Point(20, 28), new Point(1, 15) })
+				Near(255, 0, 0, bmp.GetPixel(p.X, p.Y));
+			Near(255, 255, 255, bmp.GetPixel(20, 15));
+			Near(255, 255, 255, bmp.GetPixel(5, 5));
+		}
 	}
 
 	[Fact]
