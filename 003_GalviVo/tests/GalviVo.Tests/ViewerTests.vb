@@ -61,24 +61,17 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub AcceptWithTheKickNotAfterTheStartWritesReturnTimeZero()
-        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
-        Directory.CreateDirectory(dir)
-        Dim file = Path.Combine(dir, "a.nrt")
-        Dim s = TestFiles.MakeShot()
-        s.AnalysisInfo.DataStart = 250 : s.AnalysisInfo.FluidKick = 6000 : s.AnalysisInfo.ReturnTime = 11.776
-        TestFiles.WriteShot(file, s)
+        Dim dir = StartupTests.FolderWithShots()
         Using f As New dxfrmStartup
             f.Show()
             f.LoadFolder(dir)
-            f.GridView1.FocusedRowHandle = 0
+            f.GridView1.FocusedRowHandle = 1            ' a.nrt: start 250, kick 6000, return time 11.7759
             ViewShot(f, Sub(v)
                             v.SignalTrace.FluidKick = 0
                             v.rgMarkingMode.EditValue = "Marking Mode = Pick Data Start"
                         End Sub, True)
-            Dim msg = "", shot As New ShotFileInfo_type
-            ParseFileBytes(IsValidFileNRT(file, msg), shot, False)
-            Assert.Equal(0.0, shot.AnalysisInfo.ReturnTime)
-            Assert.Equal(0.0, CDbl(f.GridView1.GetDataRow(0)("RETURN TIME (seconds)")))
+            Assert.Equal(0.0, StartupTests.ReadShot(Path.Combine(dir, "a.nrt")).AnalysisInfo.ReturnTime)
+            Assert.Equal(0.0, CDbl(f.GridView1.GetDataRow(1)("RETURN TIME (seconds)")))
         End Using
         Directory.Delete(dir, True)
     End Sub
