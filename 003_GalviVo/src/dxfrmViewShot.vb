@@ -207,8 +207,8 @@ Public Class dxfrmViewShot
             lcTenCollarCount.Text = "10-Collar Count = " & String.Format("{0:0.0}", SignalTrace.FixedCalliperCount) & " collar(s)"
 
         Else
-            ' FixedCalliperCount is not reset here, so it keeps its last value while the label
-            ' shows zero.
+            ' Both markers on one sample give no spacing, so the count is zero.
+            SignalTrace.FixedCalliperCount = 0.0
             lcTenCollarCount.Text = "10-Collar Count = 0.0 collar(s)"
 
         End If

@@ -60,7 +60,7 @@ Public Class ViewerTests
     End Sub
 
     <Fact>
-    Public Sub AcceptWithTheKickNotAfterTheStartWritesReturnTimeZero()
+    Public Sub AcceptWithTheKickNotAfterTheStartAndTenCollarMarkersOnOneSampleWritesZeros()
         Dim dir = StartupTests.FolderWithShots()
         Using f As New dxfrmStartup
             f.Show()
@@ -68,10 +68,13 @@ Public Class ViewerTests
             f.GridView1.FocusedRowHandle = 1            ' a.nrt: start 250, kick 6000, return time 11.7759
             ViewShot(f, Sub(v)
                             v.SignalTrace.FluidKick = 0
+                            v.SignalTrace.FixedCalliperCount = 212.582      ' as an earlier spacing left it
+                            v.SignalTrace.StartTenCollarSpacing = 1465 : v.SignalTrace.EndTenCollarSpacing = 1465
                             v.rgMarkingMode.EditValue = "Marking Mode = Pick Data Start"
                         End Sub, True)
-            Assert.Equal(0.0, StartupTests.ReadShot(Path.Combine(dir, "a.nrt")).AnalysisInfo.ReturnTime)
-            Assert.Equal(0.0, CDbl(f.GridView1.GetDataRow(1)("RETURN TIME (seconds)")))
+            Dim info = StartupTests.ReadShot(Path.Combine(dir, "a.nrt")).AnalysisInfo, row = f.GridView1.GetDataRow(1)
+            Assert.Equal({0.0, 0.0}, {info.ReturnTime, info.FixedCalliperCount})
+            Assert.Equal({0.0, 0.0}, {CDbl(row("RETURN TIME (seconds)")), CDbl(row("FIXED CALLIPER COUNT"))})
         End Using
         Directory.Delete(dir, True)
     End Sub
