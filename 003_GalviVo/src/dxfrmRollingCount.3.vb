@@ -28,8 +28,8 @@ Partial Public Class dxfrmRollingCount
             m_chart.AxisX.GetScrollView(VisibleMinX, VisibleMaxX)
             m_chart.AxisY.GetScrollView(VisibleMinY, VisibleMaxY)
             ' Setup runs only while m_firstPage is True, so later pages reuse this strip count.
-            ' Example: an X axis of 0 to 10 s with 2 s strips gives Ceiling(5) - 1 = 4 strips.
-            m_colCount = Convert.ToInt32(Math.Ceiling((lAxisXMax - lAxisXMin) / m_SecondsPerStrip)) - 1
+            ' Example: an X axis of 0 to 10.25 s with 2 s strips and 0.25 s overlap gives Ceiling(5) = 5 strips.
+            m_colCount = Convert.ToInt32(Math.Ceiling((lAxisXMax - lAxisXMin - m_StripOverlap) / m_SecondsPerStrip))
             m_col = 0
 
             lAxisYMin = m_chart.AxisY.Min

@@ -37,4 +37,39 @@ Public Class PrintTests
                         Function(c) c.GetBrightness() < 0.5 AndAlso c.R <> c.B)
     End Sub
 
+    <Fact>
+    Public Sub RollingCountPrintPreviewDrawsTheLastStrip()
+        Dim dir = StartupTests.FolderWithShots()
+        Dim Pages As PreviewPageInfo() = Nothing
+        Dim Preview = Sub(d As PrintPreviewDialog)
+                          Dim pc As New PreviewPrintController
+                          d.Document.PrintController = pc
+                          d.Document.Print()
+                          Pages = pc.GetPreviewPageInfo()
+                          d.Close()
+                      End Sub
+        Dim Options = Sub(d As dxfrmStripChartPrintOptions)
+                          d.seditStripsPerPage.EditValue = 1D : d.seditSecondsPerStrip.EditValue = 11D
+                          d.DialogResult = DialogResult.OK
+                      End Sub
+        Using f As New dxfrmStartup
+            f.LoadFolder(dir)
+            f.GridView1.FocusedRowHandle = 0            ' b.nrt, no fluid kick: printed from 0 to 33 s
+            Using r = BatchKicksAndGraphTests.Acting(Of dxfrmRollingCount)(
+                          Sub(c)
+                              Using o = BatchKicksAndGraphTests.Acting(Of dxfrmStripChartPrintOptions)(Options),
+                                    p = BatchKicksAndGraphTests.Acting(Of PrintPreviewDialog)(Preview)
+                                  c.bbiPrint.PerformClick()
+                              End Using
+                              c.bbiCancel.PerformClick()
+                          End Sub)
+                f.PerformRollingCount()
+            End Using
+        End Using
+        Directory.Delete(dir, True)
+
+        ' 11 s strips with 0.1 s overlap up to 33 s: 3 strips, one to a page.
+        Assert.Equal(3, Pages.Length)
+    End Sub
+
 End Class
