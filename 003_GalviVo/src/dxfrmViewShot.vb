@@ -1044,10 +1044,10 @@ Public Class dxfrmViewShot
             fEnd = m_chart.AxisX.Max
             m_chart.AxisX.GetScrollView(vStart, vEnd)
             m_chart.AxisY.GetScrollView(vYStart, vYEnd)
-            ' The number of strips is the X range divided by the strip length, rounded up, minus
-            ' one. For example, a range of 0 to 12.1 s with 1.5 s strips gives 12.1 / 1.5 = 8.07,
-            ' which rounds up to 9, so 8 strips.
-            m_colCount = Convert.ToInt32(Math.Ceiling((fEnd - fStart) / m_SecondsPerStrip)) - 1
+            ' The number of strips is the X range less the overlap divided by the strip length,
+            ' rounded up. For example, a range of 0 to 12.1 s with 1.5 s strips and 0.1 s overlap
+            ' gives 12.0 / 1.5 = 8 strips; 0 to 33 s gives 32.9 / 1.5 = 21.93, so 22 strips.
+            m_colCount = Convert.ToInt32(Math.Ceiling((fEnd - fStart - m_StripOverlap) / m_SecondsPerStrip))
             m_col = 0
 
             fYStart = m_chart.AxisY.Min
