@@ -58,7 +58,7 @@ Public Class dxfrmSaveOptionsNRT
         ceditChangeToDownloadFolder.Checked = My.Settings.ChangeToDownloadFolder
     End Sub
 
-    Private Sub ceditChangeToDownloadFolder_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ceditChangeToDownloadFolder.CheckedChanged
+    Private Sub ceditChangeToDownloadFolder_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ceditChangeToDownloadFolder.CheckedChanged, lcSaveFolderPath.TextChanged
         lcFolderWillBeRefreshed.Visible = False
         If ceditChangeToDownloadFolder.Checked Then
             ' This is an exact, case-sensitive string match. strCurrentFolderPath must be set in
