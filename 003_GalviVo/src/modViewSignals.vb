@@ -558,8 +558,8 @@ Module modViewSignals
         shSamplerStart = CShort(((filterLength) \ 2))
         ' Moves outputs up by half the window so each sits at the centre of the samples it summed;
         ' the sum over samples 100 to 300 lands at 200. Walking downward moves each value before
-        ' anything is written over it. Indices below filterLength keep their unshifted values.
-        For sbSampler = lhSamplerLast - 1 - shSamplerStart To (shSamplerStart) Step -1
+        ' anything is written over it. Indices below half the window keep their unshifted values.
+        For sbSampler = lhSamplerLast - 1 - shSamplerStart To 0 Step -1
             BandPassFilteredData(sbSampler + shSamplerStart) = BandPassFilteredData(sbSampler)
         Next sbSampler
 
