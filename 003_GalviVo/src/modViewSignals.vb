@@ -1289,9 +1289,9 @@ RollingAverageError:
             sngTempArray(shCounter) = AveragedData(shCounter) - avg
         Next shCounter
 
-        ' Copies index 100 to the end back into AveragedData. The first 100 samples keep their
-        ' gained values, and the last 100 receive the zeros left in sngTempArray.
-        Array.Copy(sngTempArray, bTooFar, AveragedData, bTooFar, TotalDataPoints - bTooFar)
+        ' Copies index 100 to TotalDataPoints - 101 back into AveragedData. The first and last 100
+        ' samples keep their gained values.
+        Array.Copy(sngTempArray, bTooFar, AveragedData, bTooFar, TotalDataPoints - 2 * bTooFar)
 
         'This ReScale is to available range after autogain.
         ReScaleValues(ReScaleMax, AveragedData, TotalDataPoints)
