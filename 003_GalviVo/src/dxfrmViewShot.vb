@@ -74,7 +74,7 @@ Public Class dxfrmViewShot
 
     ''' <summary>
     ''' Builds the signal traces and plots both charts. If GetAcousticSignal fails, the method
-    ''' returns without any message.
+    ''' shows its error message and returns.
     ''' </summary>
     Friend Sub DisplayShotSignal(DataSamples() As Integer, pf As dxfrmProgress, ShotHeader As modAcousticShot.ShotHeader_Type)
 
@@ -82,7 +82,10 @@ Public Class dxfrmViewShot
         pf.lcProgressMessage.Text = String.Format("Preparing data...")
         pf.Refresh()
         Application.DoEvents()
-        If Not GetAcousticSignal(DataSamples, ShotSampleRate, SignalTrace, strErrMsg, pf) Then Exit Sub
+        If Not GetAcousticSignal(DataSamples, ShotSampleRate, SignalTrace, strErrMsg, pf) Then
+            DevExpress.XtraEditors.XtraMessageBox.Show("Unable to show shot signal!" & vbCrLf & strErrMsg, "An error occurred!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
 
         pf.lcProgressMessage.Text = String.Format("Plotting charts...")
         Application.DoEvents()
