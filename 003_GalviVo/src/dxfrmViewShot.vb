@@ -995,6 +995,7 @@ Public Class dxfrmViewShot
         NewReport.ShowPreviewDialog()
         NewReport.Dispose()
         m_Document.Dispose()
+        m_chart.Dispose()
 
         GC.Collect()
 
