@@ -1412,7 +1412,7 @@ Public Class dxfrmViewShot
             Application.DoEvents()
             ' strShotDateTime must parse as a date, or Convert.ToDateTime throws before any chart
             ' is re-plotted.
-            If PlotFullChart(cfxFull, SignalTrace, strWellName, strUWI, "", ShotSampleRate) And PlotStripChart(cfxStripChart, SignalTrace, String.Format("{0:yyyy-MMM-dd  HH:mm:ss}", Convert.ToDateTime(strShotDateTime)), strNotes, "", ShotSampleRate) Then
+            If PlotFullChart(cfxFull, SignalTrace, strWellName, strUWI, "", ShotSampleRate) And PlotStripChart(cfxStripChart, SignalTrace, String.Format("{0:yyyy-MMM-dd  HH:mm:ss}", Convert.ToDateTime(strShotDateTime)), strNotes, "ELNOTIX Gauge Pressure = " & Me.strPressure, ShotSampleRate) Then
                 UpdateMarkersLabels()
 
                 ' Restore the scroll position of the strip chart...
