@@ -372,6 +372,7 @@ Public Class dxfrmGraph
         rptPreview.Dispose()
 
         m_Document.Dispose()
+        m_chart.Dispose()
 
         ' FORCE CLEAN UP / RECLAIM MEMORY
         GC.Collect()
