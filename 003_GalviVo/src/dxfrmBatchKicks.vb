@@ -386,21 +386,26 @@ L0:
                     ' grid and to their files.
                     If dr1.Item("MODIFIED") = True Then
                         iMainGridCurrentRow = dr1.Item("GRID ROW")
-                        ' GRID ROW holds the main grid row handle that PopulateGrid recorded. The
-                        ' main grid must keep the same row order while this form is open, or the
-                        ' values land on the wrong row.
-                        dr2 = Me.MainGridView.GetDataRow(iMainGridCurrentRow)
-                        dr2.Item("START OF DATA") = dr1.Item("START OF DATA")
-                        dr2.Item("FLUID KICK") = dr1.Item("FLUID KICK")
-                        ' Column names differ between the grids: RETURN TIME here, RETURN TIME
-                        ' (seconds) in the main grid.
-                        dr2.Item("RETURN TIME (seconds)") = dr1.Item("RETURN TIME")
-                        ' The caliper and velocity counts are zeroed here, and UpdateShotDataBK
-                        ' zeroes them in the file, so the grid and the file agree.
-                        dr2.Item("FIXED CALLIPER COUNT") = 0
-                        dr2.Item("ROLLING CALLIPER COUNT") = 0
-                        dr2.Item("ACOUSTIC VELOCITY COUNT") = 0
-                        Me.UpdateShotDataBK(Me.FileFolderPathName & dr1.Item("FILE NAME"), dr1.Item("START OF DATA"), dr1.Item("FLUID KICK"), dr1.Item("RETURN TIME"))
+                        ' A file that cannot be read or rewritten is reported, and its main grid
+                        ' row keeps its values.
+                        If Me.UpdateShotDataBK(Me.FileFolderPathName & dr1.Item("FILE NAME"), dr1.Item("START OF DATA"), dr1.Item("FLUID KICK"), dr1.Item("RETURN TIME")) Then
+                            ' GRID ROW holds the main grid row handle that PopulateGrid recorded. The
+                            ' main grid must keep the same row order while this form is open, or the
+                            ' values land on the wrong row.
+                            dr2 = Me.MainGridView.GetDataRow(iMainGridCurrentRow)
+                            dr2.Item("START OF DATA") = dr1.Item("START OF DATA")
+                            dr2.Item("FLUID KICK") = dr1.Item("FLUID KICK")
+                            ' Column names differ between the grids: RETURN TIME here, RETURN TIME
+                            ' (seconds) in the main grid.
+                            dr2.Item("RETURN TIME (seconds)") = dr1.Item("RETURN TIME")
+                            ' The caliper and velocity counts are zeroed here, as UpdateShotDataBK
+                            ' zeroed them in the file, so the grid and the file agree.
+                            dr2.Item("FIXED CALLIPER COUNT") = 0
+                            dr2.Item("ROLLING CALLIPER COUNT") = 0
+                            dr2.Item("ACOUSTIC VELOCITY COUNT") = 0
+                        Else
+                            DevExpress.XtraEditors.XtraMessageBox.Show(String.Format("Unable to update file ({0})!", Me.FileFolderPathName & dr1.Item("FILE NAME")), "Update failed!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                        End If
                     End If
                     pf.lcProgressMessage.Text = String.Format("Saving changes: {0}... {1:###,##0} of {2:###,##0}", dr1.Item("DATE - TIME"), intRowsProcessed, intCount)
                     pf.lcSubMessage.Text = String.Format("Elapsed time: {0:###,##0} second(s)", .ElapsedMilliseconds \ 1000)

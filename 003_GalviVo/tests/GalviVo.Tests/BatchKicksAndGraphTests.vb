@@ -52,6 +52,26 @@ Public Class BatchKicksAndGraphTests
     End Sub
 
     <Fact>
+    Public Sub BatchKicksAcceptReportsAShotItCannotRewriteAndKeepsItsRow()
+        OnFolder(Sub(f, dir)
+                     Dim row = f.GridView1.GetDataRow(0)
+                     row("SELECTED") = True
+                     Dim Captions As New List(Of String)
+                     ' b.nrt gets its kick marked, then stops being a shot file before Accept.
+                     Using Acting(Of dxfrmBatchKicks)(Sub(b)
+                                                          File.WriteAllBytes(Path.Combine(dir, "b.nrt"), New Byte(1999) {})
+                                                          Using StartupTests.Answering(DialogResult.OK, Captions)
+                                                              b.bbiAccept.PerformClick()
+                                                          End Using
+                                                      End Sub)
+                         f.bbiBatchKicks.PerformClick()
+                     End Using
+                     Assert.Contains("Update failed!", Captions)
+                     Assert.Equal(0, CInt(row("FLUID KICK")))
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GraphHasAPointPerSelectedRowAtItsTimeAndValue()
         OnFolder(Sub(f, dir)
                      f.GridView1.GetDataRow(0)("SELECTED") = True
