@@ -282,13 +282,13 @@ L0:
         Me.lcStartTime.Text = "Data Start @ " & String.Format("{0:0.0###}", Me.SignalTrace.DataStart / Me.ShotSampleRate)
         Me.lcKickTime.Text = "Fluid Kick @ " & String.Format("{0:0.0###}", Me.SignalTrace.FluidKick / Me.ShotSampleRate)
 
-        ' When the kick is not after the start, ReturnTime keeps whatever value it had, and only
-        ' the label shows 0.0.
+        ' When the kick is not after the start, ReturnTime is 0.
         If Me.SignalTrace.FluidKick > Me.SignalTrace.DataStart Then
             ' Example: kick 3000, start 500, rate 500 gives 2500 / 500 = 5.0 seconds.
             Me.SignalTrace.ReturnTime = Math.Round((Me.SignalTrace.FluidKick - Me.SignalTrace.DataStart) / Me.ShotSampleRate, 4)
             Me.lcReturnTime.Text = "Return Time = " & String.Format("{0:0.0###}", Me.SignalTrace.ReturnTime) & " second(s)"
         Else
+            Me.SignalTrace.ReturnTime = 0.0
             Me.lcReturnTime.Text = "Return Time = 0.0 second(s)"
         End If
     End Sub

@@ -52,6 +52,27 @@ Public Class BatchKicksAndGraphTests
     End Sub
 
     <Fact>
+    Public Sub BatchKicksKickClickedBeforeTheStartGivesReturnTimeZero()
+        OnFolder(Sub(f, dir)
+                     Dim row = f.GridView1.GetDataRow(1)
+                     row("SELECTED") = True
+                     ' a.nrt (start 250, return time 11.7759): the kick is clicked at about sample 65.
+                     Using Acting(Of dxfrmBatchKicks)(Sub(b)
+                                                          Dim c = b.cfxStripChart
+                                                          c.AxisX.SetScrollView(0, 0.4)
+                                                          GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                                                              .Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, c.Width \ 3, c.Height \ 2, 0)})
+                                                          b.bbiAccept.PerformClick()
+                                                      End Sub)
+                         f.bbiBatchKicks.PerformClick()
+                     End Using
+                     Dim shot = StartupTests.ReadShot(Path.Combine(dir, "a.nrt"))
+                     Assert.InRange(shot.AnalysisInfo.FluidKick, 1, 249)
+                     Assert.Equal({0.0, 0.0}, {shot.AnalysisInfo.ReturnTime, CDbl(row("RETURN TIME (seconds)"))})
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BatchKicksAcceptReportsAShotItCannotRewriteAndKeepsItsRow()
         OnFolder(Sub(f, dir)
                      Dim row = f.GridView1.GetDataRow(0)
