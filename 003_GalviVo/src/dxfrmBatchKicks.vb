@@ -992,6 +992,7 @@ ErrHandler:
     ''' </summary>
     Private Sub UpdateReturnTimesGraph(ByVal cfx As Chart, ByVal GridView1 As GridView)
         Dim dblTime As Double
+        Dim dblMaxTime As Double = 0
         Dim i As Integer
         Dim lngDataPointCount As UInt16 = 0
         ' If there are no rows, MinDateTime stays Now and appears only in the axis title.
@@ -1024,7 +1025,7 @@ ErrHandler:
             lDPCount = lngDataPointCount
 
             ' setup the chart
-            .Data.Series = 0
+            .Data.Series = lSeries
             .Data.Points = lngDataPointCount
 
             ' display datapoints
@@ -1036,6 +1037,7 @@ ErrHandler:
                     ' DateDiff counts whole seconds, so a shot 90 minutes after the earliest plots
                     ' at 5400 / 3600 = 1.5.
                     dblTime = CType(DateDiff(DateInterval.Second, MinDateTime, dr.Item("DATE - TIME")), Double) / 3600        ' hours
+                    dblMaxTime = Math.Max(dblMaxTime, dblTime)
 
                     .Data.X(0, lngDataPointCount2 - 1) = dblTime
                     ' The point's Tag, set next, is the row handle i. cfxGraph_MouseClick and the
@@ -1060,8 +1062,8 @@ ErrHandler:
             ' set AXIS properties
             .AxisX.Title.Text = String.Format("Hours Since {0}", MinDateTime)
             .AxisX.Min = 0
-            If GridView1.DataRowCount > 0 Then
-                .AxisX.Max = dblTime
+            If dblMaxTime > 0 Then
+                .AxisX.Max = dblMaxTime
             Else
                 .AxisX.Max = 1
             End If
