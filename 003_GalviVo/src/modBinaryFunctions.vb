@@ -205,10 +205,10 @@ Module modBinaryFunctions
 
         uintCalliperPointsLength = 0
         bytCalliperPoints = {}
-        ' Nothing and an empty array both give a zero length, but the offset is still written and
-        ' then equals the end of the file. Each point is stored as a 4-byte Integer, so 3 points
-        ' take 12 bytes.
-        If CalliperPoints IsNot Nothing AndAlso CalliperPoints.Length > 0 Then
+        ' Nothing, an empty array and a False save flag all give a zero length, but the offset is
+        ' still written and then equals the end of the file. Each point is stored as a 4-byte
+        ' Integer, so 3 points take 12 bytes.
+        If boolSaveCalliperPoints = True AndAlso CalliperPoints IsNot Nothing AndAlso CalliperPoints.Length > 0 Then
             uintCalliperPointsLength = CalliperPoints.Length * 4
             ReDim bytCalliperPoints(uintCalliperPointsLength - 1)
             For i As Integer = 0 To CalliperPoints.Length - 1

@@ -31,6 +31,13 @@ Public Class ShotFileTests
         File.Delete(f)
     End Sub
 
+    <Fact>
+    Public Sub CalliperPointsNotSavedAreLeftOutOfTheFile()
+        Dim s = TestFiles.MakeShot()
+        Assert.Equal(CreateBinaryFileBytesNRT(s.DeviceInfo, s.Coefficients, s.ShotHeader, s.JustShotDataBytes, s.DataSamples, True, s.AnalysisInfo, False, Nothing),
+                     CreateBinaryFileBytesNRT(s.DeviceInfo, s.Coefficients, s.ShotHeader, s.JustShotDataBytes, s.DataSamples, True, s.AnalysisInfo, False, {300, 570}))
+    End Sub
+
     Private Sub SetCrc(ByVal FileBytes() As Byte)
         BitConverter.GetBytes(clsCRC.CalcCRC(FileBytes.Skip(2).ToArray(), FileBytes.Length - 2)).CopyTo(FileBytes, 0)
     End Sub
