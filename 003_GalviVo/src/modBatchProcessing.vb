@@ -231,37 +231,39 @@ Module modBatchProcessing
 
         Dim CurrentPass As UInt16 = 0US
 
-        For x1 As Integer = 0 To GridView1.DataRowCount - 1
-            If GridView1.IsDataRow(x1) Then
-                Dim CurrentRow As DataRow = GridView1.GetDataRow(x1)
-                If CurrentRow.Item("SELECTED") = True Then
-                    ' The path is built by plain concatenation, so strCurrentFolderPath must
-                    ' already end with a directory separator.
-                    MarkStart_SingleRow(GridView1, CType((strCurrentFolderPath & CurrentRow.Item("FILE NAME")), String), x1,
-                                        strDetectionMethod, LoudestNoiseWindowSeconds, FixedLocationSeconds)
-                    CurrentPass += 1US
-                    f1.lcProgressMessage.Text = String.Format("Processing [STARTS]: {0}... {1:###,##0} of {2:###,##0}", CurrentRow.Item("DATE - TIME"), CurrentPass, RowCount)
-                    ' Integer division shows elapsed time in whole seconds.
-                    f1.lcSubMessage.Text = String.Format("Elapsed time: {0:###,##0} second(s)", sw.ElapsedMilliseconds \ 1000)
-                    f1.pbcShowProgress.Position = CInt(CurrentPass)
-                    ' DoEvents lets an Abort click set boolAbort. The check comes after each file,
-                    ' so the file in progress is always finished and saved before the batch stops.
-                    Application.DoEvents()
-                    If f1.boolAbort Then Exit For
+        Try
+            For x1 As Integer = 0 To GridView1.DataRowCount - 1
+                If GridView1.IsDataRow(x1) Then
+                    Dim CurrentRow As DataRow = GridView1.GetDataRow(x1)
+                    If CurrentRow.Item("SELECTED") = True Then
+                        ' The path is built by plain concatenation, so strCurrentFolderPath must
+                        ' already end with a directory separator.
+                        MarkStart_SingleRow(GridView1, CType((strCurrentFolderPath & CurrentRow.Item("FILE NAME")), String), x1,
+                                            strDetectionMethod, LoudestNoiseWindowSeconds, FixedLocationSeconds)
+                        CurrentPass += 1US
+                        f1.lcProgressMessage.Text = String.Format("Processing [STARTS]: {0}... {1:###,##0} of {2:###,##0}", CurrentRow.Item("DATE - TIME"), CurrentPass, RowCount)
+                        ' Integer division shows elapsed time in whole seconds.
+                        f1.lcSubMessage.Text = String.Format("Elapsed time: {0:###,##0} second(s)", sw.ElapsedMilliseconds \ 1000)
+                        f1.pbcShowProgress.Position = CInt(CurrentPass)
+                        ' DoEvents lets an Abort click set boolAbort. The check comes after each file,
+                        ' so the file in progress is always finished and saved before the batch stops.
+                        Application.DoEvents()
+                        If f1.boolAbort Then Exit For
+                    End If
                 End If
-            End If
-        Next x1
+            Next x1
+        Finally
+            ' This is reached after a normal finish, an abort or a file that throws, so the columns
+            ' are locked again and the progress form closed either way.
+            data.Columns("START OF DATA").ReadOnly = True
+            data.Columns("RETURN TIME (seconds)").ReadOnly = True
+            data.Columns("FIXED CALLIPER COUNT").ReadOnly = True
+            data.Columns("ACOUSTIC VELOCITY COUNT").ReadOnly = True
+            data.Columns("ROLLING CALLIPER COUNT").ReadOnly = True
 
-        ' This is reached after a normal finish and after an abort, so the columns are locked
-        ' again either way.
-        data.Columns("START OF DATA").ReadOnly = True
-        data.Columns("RETURN TIME (seconds)").ReadOnly = True
-        data.Columns("FIXED CALLIPER COUNT").ReadOnly = True
-        data.Columns("ACOUSTIC VELOCITY COUNT").ReadOnly = True
-        data.Columns("ROLLING CALLIPER COUNT").ReadOnly = True
-
-        sw.Stop() : sw = Nothing
-        f1.Close() : f1.Dispose()
+            sw.Stop() : sw = Nothing
+            f1.Close() : f1.Dispose()
+        End Try
         GC.Collect()
 
     End Sub
