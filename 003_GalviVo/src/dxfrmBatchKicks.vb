@@ -282,13 +282,13 @@ L0:
         Me.lcStartTime.Text = "Data Start @ " & String.Format("{0:0.0###}", Me.SignalTrace.DataStart / Me.ShotSampleRate)
         Me.lcKickTime.Text = "Fluid Kick @ " & String.Format("{0:0.0###}", Me.SignalTrace.FluidKick / Me.ShotSampleRate)
 
-        ' When the kick is not after the start, ReturnTime keeps whatever value it had, and only
-        ' the label shows 0.0.
+        ' When the kick is not after the start, ReturnTime is 0.
         If Me.SignalTrace.FluidKick > Me.SignalTrace.DataStart Then
             ' Example: kick 3000, start 500, rate 500 gives 2500 / 500 = 5.0 seconds.
             Me.SignalTrace.ReturnTime = Math.Round((Me.SignalTrace.FluidKick - Me.SignalTrace.DataStart) / Me.ShotSampleRate, 4)
             Me.lcReturnTime.Text = "Return Time = " & String.Format("{0:0.0###}", Me.SignalTrace.ReturnTime) & " second(s)"
         Else
+            Me.SignalTrace.ReturnTime = 0.0
             Me.lcReturnTime.Text = "Return Time = 0.0 second(s)"
         End If
     End Sub
@@ -386,21 +386,26 @@ L0:
                     ' grid and to their files.
                     If dr1.Item("MODIFIED") = True Then
                         iMainGridCurrentRow = dr1.Item("GRID ROW")
-                        ' GRID ROW holds the main grid row handle that PopulateGrid recorded. The
-                        ' main grid must keep the same row order while this form is open, or the
-                        ' values land on the wrong row.
-                        dr2 = Me.MainGridView.GetDataRow(iMainGridCurrentRow)
-                        dr2.Item("START OF DATA") = dr1.Item("START OF DATA")
-                        dr2.Item("FLUID KICK") = dr1.Item("FLUID KICK")
-                        ' Column names differ between the grids: RETURN TIME here, RETURN TIME
-                        ' (seconds) in the main grid.
-                        dr2.Item("RETURN TIME (seconds)") = dr1.Item("RETURN TIME")
-                        ' The caliper and velocity counts are zeroed here, and UpdateShotDataBK
-                        ' zeroes them in the file, so the grid and the file agree.
-                        dr2.Item("FIXED CALLIPER COUNT") = 0
-                        dr2.Item("ROLLING CALLIPER COUNT") = 0
-                        dr2.Item("ACOUSTIC VELOCITY COUNT") = 0
-                        Me.UpdateShotDataBK(Me.FileFolderPathName & dr1.Item("FILE NAME"), dr1.Item("START OF DATA"), dr1.Item("FLUID KICK"), dr1.Item("RETURN TIME"))
+                        ' A file that cannot be read or rewritten is reported, and its main grid
+                        ' row keeps its values.
+                        If Me.UpdateShotDataBK(Me.FileFolderPathName & dr1.Item("FILE NAME"), dr1.Item("START OF DATA"), dr1.Item("FLUID KICK"), dr1.Item("RETURN TIME")) Then
+                            ' GRID ROW holds the main grid row handle that PopulateGrid recorded. The
+                            ' main grid must keep the same row order while this form is open, or the
+                            ' values land on the wrong row.
+                            dr2 = Me.MainGridView.GetDataRow(iMainGridCurrentRow)
+                            dr2.Item("START OF DATA") = dr1.Item("START OF DATA")
+                            dr2.Item("FLUID KICK") = dr1.Item("FLUID KICK")
+                            ' Column names differ between the grids: RETURN TIME here, RETURN TIME
+                            ' (seconds) in the main grid.
+                            dr2.Item("RETURN TIME (seconds)") = dr1.Item("RETURN TIME")
+                            ' The caliper and velocity counts are zeroed here, as UpdateShotDataBK
+                            ' zeroed them in the file, so the grid and the file agree.
+                            dr2.Item("FIXED CALLIPER COUNT") = 0
+                            dr2.Item("ROLLING CALLIPER COUNT") = 0
+                            dr2.Item("ACOUSTIC VELOCITY COUNT") = 0
+                        Else
+                            DevExpress.XtraEditors.XtraMessageBox.Show(String.Format("Unable to update file ({0})!", Me.FileFolderPathName & dr1.Item("FILE NAME")), "Update failed!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                        End If
                     End If
                     pf.lcProgressMessage.Text = String.Format("Saving changes: {0}... {1:###,##0} of {2:###,##0}", dr1.Item("DATE - TIME"), intRowsProcessed, intCount)
                     pf.lcSubMessage.Text = String.Format("Elapsed time: {0:###,##0} second(s)", .ElapsedMilliseconds \ 1000)
@@ -987,6 +992,7 @@ ErrHandler:
     ''' </summary>
     Private Sub UpdateReturnTimesGraph(ByVal cfx As Chart, ByVal GridView1 As GridView)
         Dim dblTime As Double
+        Dim dblMaxTime As Double = 0
         Dim i As Integer
         Dim lngDataPointCount As UInt16 = 0
         ' If there are no rows, MinDateTime stays Now and appears only in the axis title.
@@ -1019,7 +1025,7 @@ ErrHandler:
             lDPCount = lngDataPointCount
 
             ' setup the chart
-            .Data.Series = 0
+            .Data.Series = lSeries
             .Data.Points = lngDataPointCount
 
             ' display datapoints
@@ -1031,6 +1037,7 @@ ErrHandler:
                     ' DateDiff counts whole seconds, so a shot 90 minutes after the earliest plots
                     ' at 5400 / 3600 = 1.5.
                     dblTime = CType(DateDiff(DateInterval.Second, MinDateTime, dr.Item("DATE - TIME")), Double) / 3600        ' hours
+                    dblMaxTime = Math.Max(dblMaxTime, dblTime)
 
                     .Data.X(0, lngDataPointCount2 - 1) = dblTime
                     ' The point's Tag, set next, is the row handle i. cfxGraph_MouseClick and the
@@ -1055,8 +1062,8 @@ ErrHandler:
             ' set AXIS properties
             .AxisX.Title.Text = String.Format("Hours Since {0}", MinDateTime)
             .AxisX.Min = 0
-            If GridView1.DataRowCount > 0 Then
-                .AxisX.Max = dblTime
+            If dblMaxTime > 0 Then
+                .AxisX.Max = dblMaxTime
             Else
                 .AxisX.Max = 1
             End If
