@@ -165,7 +165,7 @@ namespace DravoTec.WinForms.Adornments
 		{
 		}
 
-		public ImageStrip(ImageStrip t, Bitmap mask) : this((Rectangle[])t.regions.Clone(), mask) { }
+		public ImageStrip(ImageStrip t, Bitmap mask) : this(t.regions == null ? null : (Rectangle[])t.regions.Clone(), mask) { }
 
 		public static Rectangle[] ReadRegions(IDataReader factory)
 		{

@@ -1,6 +1,9 @@
 using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.Drawing.Imaging;
+using System.IO;
+using System.Resources;
 using DravoTec.WinForms;
 using DravoTec.WinForms.Adornments;
 using DravoTec.WinForms.Internal;
@@ -53,6 +56,38 @@ public class AdornmentTests
 		from.Serialize(false, a);
 		a.Loading = true;
 		to.Serialize(true, a);
+	}
+
+	// Pieces of a self-defined skin, slot x y w h: the corners (1, 2, 5, 7) 6x6, the rest 4x4.
+	const string Corners = "0 0 0 4 4 1 4 0 6 6 2 10 0 6 6 3 16 0 4 4 4 20 0 4 4 5 24 0 6 6 6 30 0 4 4 7 34 0 6 6";
+	const string Pieces = "15 15 " + Corners + " 8 40 0 4 4 9 44 0 4 4 10 48 0 4 4 11 52 0 4 4 12 56 0 4 4 13 60 0 4 4 14 64 0 4 4";
+
+	static byte[] Png(Color c)
+	{
+		using (Bitmap bmp = new Bitmap(68, 6))
+		using (MemoryStream ms = new MemoryStream())
+		{
+			using (Graphics g = Graphics.FromImage(bmp))
+				g.Clear(c);
+			bmp.Save(ms, ImageFormat.Png);
+			return ms.ToArray();
+		}
+	}
+
+	// Writes a skin (its settings in the order LoadConfig reads them, a white mask and a clear border
+	// picture) into a .resources file and loads it.
+	static ImageBorder Skin(string flags, string inner, string borderRegions, string maskRegions)
+	{
+		string path = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".resources");
+		using (ResourceWriter w = new ResourceWriter(path))
+		{
+			w.AddResource(Path.GetFileNameWithoutExtension(path) + ".txt", flags + "\nSkin\nSkin\n0 0 0 0\n" + inner
+				+ "\n0 0 0 0\n0 0 0 0\n0 0 0 0\n0\n0 0 0 0\n0\n0 0 0 0\n0 0 0 0\n0\n0 0 0 0\n0\n" + borderRegions + "\n" + maskRegions);
+			w.AddResource("ImgBorder.bmp", Png(Color.Transparent));
+			w.AddResource("ImgMask.bmp", Png(Color.White));
+		}
+		try { return new ImageBorder(path); }
+		finally { File.Delete(path); }
 	}
 
 	[Fact]
@@ -158,6 +193,13 @@ public class AdornmentTests
 			Near(255, 255, 255, bmp.GetPixel(20, 15));
 			Near(255, 255, 255, bmp.GetPixel(5, 5));
 		}
+	}
+
+	[Fact]
+	public void SkinWithoutRegionTablesHasNoPieces()
+	{
+		ImageBorder b = Skin("0", "4 4 4 4", "-1", "-1");
+		Assert.Equal(Size.Empty, b.GetPainter(Color.Red).GetSize(ContentAlignment.TopLeft));
 	}
 
 	[Fact]
