@@ -213,7 +213,8 @@ namespace DravoTec.WinForms.Adornments
 			// Regions from the strip's own table fill the low slots and the stock set's regions
 			// are placed from slot 15, so both sources share one index space.
 			Rectangle[] borders = new Rectangle[23];
-			Array.Copy(this.regions, 0, borders, 0, this.regions.Length);
+			if(this.regions != null)
+				Array.Copy(this.regions, 0, borders, 0, this.regions.Length);
 			Array.Copy(fb.Regions, 0, borders, 15, fb.Regions.Length);
 			// The mask strip takes the stock mask bitmap and the border strip takes the stock
 			// border bitmap.

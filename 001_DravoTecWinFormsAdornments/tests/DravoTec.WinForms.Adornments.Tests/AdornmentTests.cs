@@ -90,6 +90,15 @@ public class AdornmentTests
 		finally { File.Delete(path); }
 	}
 
+	// The frame of a 40x30 area takes the border colour, red; the middle stays white.
+	static void PaintsRedFrame(ImageBorder b)
+	{
+		Bitmap bmp = Paint(40, 30, (g, r) => b.Draw(g, r, Color.White));
+		Near(255, 0, 0, bmp.GetPixel(1, 1));
+		Near(255, 0, 0, bmp.GetPixel(20, 28));
+		Near(255, 255, 255, bmp.GetPixel(20, 15));
+	}
+
 	[Fact]
 	public void GradientPaintsTwoColours()
 	{
@@ -200,6 +209,14 @@ public class AdornmentTests
 	{
 		ImageBorder b = Skin("0", "4 4 4 4", "-1", "-1");
 		Assert.Equal(Size.Empty, b.GetPainter(Color.Red).GetSize(ContentAlignment.TopLeft));
+	}
+
+	[Fact]
+	public void StockShapedSkinWithOnlyMaskRegionsPaints()
+	{
+		ImageBorder b = Skin("RoundedRectStock", "4 4 4 4", "-1", Pieces);
+		b.Color = Color.Red;
+		PaintsRedFrame(b);
 	}
 
 	[Fact]
