@@ -271,7 +271,7 @@ namespace DravoTec.WinForms.Adornments
 		{
 			BitmapSlice pair = this[b];
 
-			if(pair.Image == null)
+			if(pair.Image == null || pair.Bounds.IsEmpty)
 				return true;
 
 			Size sz = pair.Bounds.Size, szSrc = sz;

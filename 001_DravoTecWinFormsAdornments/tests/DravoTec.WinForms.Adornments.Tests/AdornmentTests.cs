@@ -220,6 +220,14 @@ public class AdornmentTests
 	}
 
 	[Fact]
+	public void SkinWithGapsInItsRegionTableExtractsThePieces()
+	{
+		ImageBorder b = Skin("ExtractBitmaps", "4 4 4 4", "15 9 " + Corners + " 14 64 0 4 4", "-1");
+		b.Color = Color.Red;
+		PaintsRedFrame(b);
+	}
+
+	[Fact]
 	public void GradientSettingsRoundTrip()
 	{
 		GradientBackground a = new GradientBackground(GradientType.Radial);
