@@ -53,9 +53,8 @@ namespace DravoTec.WinForms.Adornments {
 			if (text == null || text.Length == 0)
 				return Color.Transparent;
 			string[] parts = text.Split(new char[] { ',' });
-			// With three parts alpha stays 0, so "255,0,0" gives a fully transparent red rather
-			// than an opaque one.
-			int alpha = 0;
+			// With three parts the colour is opaque.
+			int alpha = 255;
 			int index = 0;
 			if (parts.Length != 3) {
 				if (parts.Length != 4)

@@ -205,6 +205,12 @@ public class AdornmentTests
 	}
 
 	[Fact]
+	public void SkinColourOfThreePartsIsOpaque()
+	{
+		PaintsRedFrame(Skin("BorderColor\n255,0,0", "4 4 4 4", Pieces, "-1"));
+	}
+
+	[Fact]
 	public void SkinWithoutRegionTablesHasNoPieces()
 	{
 		ImageBorder b = Skin("0", "4 4 4 4", "-1", "-1");
