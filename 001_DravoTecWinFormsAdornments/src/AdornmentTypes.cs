@@ -35,7 +35,7 @@ namespace DravoTec.WinForms.Adornments
 
 	// A border piece: the low five bits are its slot in the region table (skin slots 0-14 and
 	// 23-25, stock slots 15-22, which carry Masked); the higher bits are flags. Top2..Center2 name
-	// combined measures. No piece is 0, which MeasurePart takes for a combined measure.
+	// combined measures. No piece has a zero low byte, which MeasurePart takes for a combined one.
 	[Flags]
 	internal enum CornerPlacement
 	{

@@ -247,7 +247,8 @@ namespace DravoTec.WinForms.Adornments
 			else
 				strip = ImageSource;
 
-			if ( part != 0 )
+			// A piece has its slot or a tile bit in the low byte; a combined measure has neither.
+			if ( ((int)part & 0xff) != 0 )
 			{
 				BitmapSlice slice = strip[ part ];
 				// A part whose image slice is absent is measured by its mask slice.

@@ -234,6 +234,14 @@ public class AdornmentTests
 	}
 
 	[Fact]
+	public void SkinWithoutInnerBoundsInsetsByItsCorners()
+	{
+		Rectangle r = new Rectangle(0, 0, 100, 100), outer = r;
+		((IAdornment)Skin("0", "0 0 0 0", Pieces, "-1")).RecalcLayout(AdornmentItem.Default, ref r, ref outer, 0);
+		Assert.Equal(new Rectangle(6, 6, 88, 88), r);
+	}
+
+	[Fact]
 	public void GradientSettingsRoundTrip()
 	{
 		GradientBackground a = new GradientBackground(GradientType.Radial);
