@@ -211,9 +211,9 @@ namespace DravoTec.WinForms.Adornments
 					// Matrix33 scales alpha, so the image is drawn at 40% opacity.
 					cm.Matrix33 = 0.4f;
 					attrs.SetColorMatrix(cm, ColorMatrixFlag.Default, ColorAdjustType.Bitmap);
-					// Draws the source from 0,0 even when w.X or w.Y were shifted above.
+					// Draws the source from w.X, w.Y, past the part trimmed above.
 					gx.DrawImage(image, new Rectangle(x, y, w.Width, w.Height),
-						0, 0, w.Width, w.Height, GraphicsUnit.Pixel, attrs);
+						w.X, w.Y, w.Width, w.Height, GraphicsUnit.Pixel, attrs);
 					return AdornmentFlags.Custom;
 			}
 			return AdornmentFlags.Custom;

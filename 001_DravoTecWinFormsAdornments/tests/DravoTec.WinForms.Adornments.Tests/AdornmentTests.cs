@@ -159,6 +159,23 @@ public class AdornmentTests
 	}
 
 	[Fact]
+	public void WatermarkOfALargerImageShowsItsMiddle()
+	{
+		// 40x40, left half blue, right half red, centred in 20x20: its columns 10-29 show
+		Bitmap img = new Bitmap(40, 40);
+		using (Graphics gi = Graphics.FromImage(img))
+		{
+			gi.Clear(Color.Red);
+			gi.FillRectangle(Brushes.Blue, 0, 0, 20, 40);
+		}
+		ImageBackground ib = new ImageBackground(img);
+		ib.Mode = ImageMode.Watermark;
+		Bitmap bmp = Paint(20, 20, (g, r) => ib.Draw(g, r, Color.White));
+		Near(153, 153, 255, bmp.GetPixel(5, 10));
+		Near(255, 153, 153, bmp.GetPixel(15, 10));
+	}
+
+	[Fact]
 	public void SimpleBorderPaintsRaisedRings()
 	{
 		SimpleBorder sb = new SimpleBorder(SimpleBorderType.Raised, Color.FromArgb(200, 100, 0));
