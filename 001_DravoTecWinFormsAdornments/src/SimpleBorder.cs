@@ -110,7 +110,7 @@ namespace DravoTec.WinForms.Adornments
         FInternalOpposite = value;
         if (FHost == null)
           return;
-        FHost.OnAdornmentDirty(false, false);
+        FHost.OnAdornmentDirty(true, true);
       }
     }
 

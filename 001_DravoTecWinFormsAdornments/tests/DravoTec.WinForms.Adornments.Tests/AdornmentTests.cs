@@ -187,6 +187,27 @@ public class AdornmentTests
 		Near(255, 255, 255, bmp.GetPixel(5, 5));
 	}
 
+	// A chart that records whether it was asked to lay out again.
+	class Host : IAdornmentHost
+	{
+		internal bool Layout;
+		public IFrameAmbient FrameAmbient { get { return null; } }
+		public void OnAdornmentDirty(bool layout, bool edges) { Layout = layout; }
+		public void SetElementInfo(AdornmentElement element, ElementColor color) { }
+		public void DrawElement(IGraphicsEx gx, AdornmentElement element, ref Rectangle r) { }
+	}
+
+	[Fact]
+	public void SimpleBorderInternalOppositeAsksForLayout()
+	{
+		// A raised internal border reserves four rings, its opposite alone two.
+		SimpleBorder sb = new SimpleBorder(SimpleBorderType.Raised);
+		Host host = new Host();
+		((IAdornment)sb).Host = host;
+		sb.InternalOpposite = true;
+		Assert.True(host.Layout);
+	}
+
 	[Fact]
 	public void SimpleBorderCoreComputesAndDrawsAnEdge()
 	{
