@@ -61,7 +61,7 @@ namespace DravoTec.WinForms.Adornments
 			// drawing at x,y stays inside rc.
 			Rectangle rImage = new Rectangle(ptOrigin.X, ptOrigin.Y,
 				size.Width - ptOrigin.X, size.Height - ptOrigin.Y);
-			if (rImage.Width <= 0)
+			if (rImage.Width <= 0 || rImage.Height <= 0)
 				return Rectangle.Empty;
 
 			if (x + rImage.Width > rc.Right)
