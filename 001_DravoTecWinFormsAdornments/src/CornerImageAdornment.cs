@@ -92,7 +92,8 @@ namespace DravoTec.WinForms.Adornments
 
 			int x = r.Left, y = r.Top, limit;
 			// Tiles keep the slice's own size; only the last one is cut down.
-			Rectangle dest = new Rectangle( x, y, imageRect.Width, imageRect.Height );
+			Rectangle dest = b_tileMask ? new Rectangle( x, y, maskWidth, maskHeight )
+				: new Rectangle( x, y, imageRect.Width, imageRect.Height );
 			if ( horizontal )
 			{
 				if ( b_tileMask )
