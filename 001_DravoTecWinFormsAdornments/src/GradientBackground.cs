@@ -308,12 +308,11 @@ namespace DravoTec.WinForms.Adornments
 		{
 			get
 			{
-				return colors.ColorFrom;
+				return colors.ColorTo;
 			}
 			set
 			{
-				// The getter reads the first color while the setter writes the last color, so
-				// setting this value and reading it back can give different colors.
+				// Both the getter and the setter use the last color.
 				colors.ColorTo = value;
 			}
 		}
