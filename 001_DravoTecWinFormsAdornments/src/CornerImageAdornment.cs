@@ -92,7 +92,8 @@ namespace DravoTec.WinForms.Adornments
 
 			int x = r.Left, y = r.Top, limit;
 			// Tiles keep the slice's own size; only the last one is cut down.
-			Rectangle dest = new Rectangle( x, y, imageRect.Width, imageRect.Height );
+			Rectangle dest = b_tileMask ? new Rectangle( x, y, maskWidth, maskHeight )
+				: new Rectangle( x, y, imageRect.Width, imageRect.Height );
 			if ( horizontal )
 			{
 				if ( b_tileMask )
@@ -247,7 +248,8 @@ namespace DravoTec.WinForms.Adornments
 			else
 				strip = ImageSource;
 
-			if ( part != 0 )
+			// A piece has its slot or a tile bit in the low byte; a combined measure has neither.
+			if ( ((int)part & 0xff) != 0 )
 			{
 				BitmapSlice slice = strip[ part ];
 				// A part whose image slice is absent is measured by its mask slice.

@@ -165,7 +165,7 @@ namespace DravoTec.WinForms.Adornments
 		{
 		}
 
-		public ImageStrip(ImageStrip t, Bitmap mask) : this((Rectangle[])t.regions.Clone(), mask) { }
+		public ImageStrip(ImageStrip t, Bitmap mask) : this(t.regions == null ? null : (Rectangle[])t.regions.Clone(), mask) { }
 
 		public static Rectangle[] ReadRegions(IDataReader factory)
 		{
@@ -213,7 +213,8 @@ namespace DravoTec.WinForms.Adornments
 			// Regions from the strip's own table fill the low slots and the stock set's regions
 			// are placed from slot 15, so both sources share one index space.
 			Rectangle[] borders = new Rectangle[23];
-			Array.Copy(this.regions, 0, borders, 0, this.regions.Length);
+			if(this.regions != null)
+				Array.Copy(this.regions, 0, borders, 0, this.regions.Length);
 			Array.Copy(fb.Regions, 0, borders, 15, fb.Regions.Length);
 			// The mask strip takes the stock mask bitmap and the border strip takes the stock
 			// border bitmap.
@@ -270,7 +271,7 @@ namespace DravoTec.WinForms.Adornments
 		{
 			BitmapSlice pair = this[b];
 
-			if(pair.Image == null)
+			if(pair.Image == null || pair.Bounds.IsEmpty)
 				return true;
 
 			Size sz = pair.Bounds.Size, szSrc = sz;

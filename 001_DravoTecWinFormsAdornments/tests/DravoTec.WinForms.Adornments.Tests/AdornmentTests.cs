@@ -1,6 +1,9 @@
 using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.Drawing.Imaging;
+using System.IO;
+using System.Resources;
 using DravoTec.WinForms;
 using DravoTec.WinForms.Adornments;
 using DravoTec.WinForms.Internal;
@@ -53,6 +56,47 @@ public class AdornmentTests
 		from.Serialize(false, a);
 		a.Loading = true;
 		to.Serialize(true, a);
+	}
+
+	// Pieces of a self-defined skin, slot x y w h: the corners (1, 2, 5, 7) 6x6, the rest 4x4.
+	const string Corners = "0 0 0 4 4 1 4 0 6 6 2 10 0 6 6 3 16 0 4 4 4 20 0 4 4 5 24 0 6 6 6 30 0 4 4 7 34 0 6 6";
+	const string Pieces = "15 15 " + Corners + " 8 40 0 4 4 9 44 0 4 4 10 48 0 4 4 11 52 0 4 4 12 56 0 4 4 13 60 0 4 4 14 64 0 4 4";
+
+	static byte[] Png(Color c)
+	{
+		using (Bitmap bmp = new Bitmap(68, 6))
+		using (MemoryStream ms = new MemoryStream())
+		{
+			using (Graphics g = Graphics.FromImage(bmp))
+				g.Clear(c);
+			bmp.Save(ms, ImageFormat.Png);
+			return ms.ToArray();
+		}
+	}
+
+	// Writes a skin (its settings in the order LoadConfig reads them, a white mask and a clear border
+	// picture) into a .resources file and loads it.
+	static ImageBorder Skin(string flags, string inner, string borderRegions, string maskRegions)
+	{
+		string path = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".resources");
+		using (ResourceWriter w = new ResourceWriter(path))
+		{
+			w.AddResource(Path.GetFileNameWithoutExtension(path) + ".txt", flags + "\nSkin\nSkin\n0 0 0 0\n" + inner
+				+ "\n0 0 0 0\n0 0 0 0\n0 0 0 0\n0\n0 0 0 0\n0\n0 0 0 0\n0 0 0 0\n0\n0 0 0 0\n0\n" + borderRegions + "\n" + maskRegions);
+			w.AddResource("ImgBorder.bmp", Png(Color.Transparent));
+			w.AddResource("ImgMask.bmp", Png(Color.White));
+		}
+		try { return new ImageBorder(path); }
+		finally { File.Delete(path); }
+	}
+
+	// The frame of a 40x30 area takes the border colour, red; the middle stays white.
+	static void PaintsRedFrame(ImageBorder b)
+	{
+		Bitmap bmp = Paint(40, 30, (g, r) => b.Draw(g, r, Color.White));
+		Near(255, 0, 0, bmp.GetPixel(1, 1));
+		Near(255, 0, 0, bmp.GetPixel(20, 28));
+		Near(255, 255, 255, bmp.GetPixel(20, 15));
 	}
 
 	[Fact]
@@ -115,6 +159,23 @@ public class AdornmentTests
 	}
 
 	[Fact]
+	public void WatermarkOfALargerImageShowsItsMiddle()
+	{
+		// 40x40, left half blue, right half red, centred in 20x20: its columns 10-29 show
+		Bitmap img = new Bitmap(40, 40);
+		using (Graphics gi = Graphics.FromImage(img))
+		{
+			gi.Clear(Color.Red);
+			gi.FillRectangle(Brushes.Blue, 0, 0, 20, 40);
+		}
+		ImageBackground ib = new ImageBackground(img);
+		ib.Mode = ImageMode.Watermark;
+		Bitmap bmp = Paint(20, 20, (g, r) => ib.Draw(g, r, Color.White));
+		Near(153, 153, 255, bmp.GetPixel(5, 10));
+		Near(255, 153, 153, bmp.GetPixel(15, 10));
+	}
+
+	[Fact]
 	public void SimpleBorderPaintsRaisedRings()
 	{
 		SimpleBorder sb = new SimpleBorder(SimpleBorderType.Raised, Color.FromArgb(200, 100, 0));
@@ -124,6 +185,27 @@ public class AdornmentTests
 		Near(228, 114, 0, bmp.GetPixel(5, 1));
 		Near(150, 75, 0, bmp.GetPixel(5, 8));
 		Near(255, 255, 255, bmp.GetPixel(5, 5));
+	}
+
+	// A chart that records whether it was asked to lay out again.
+	class Host : IAdornmentHost
+	{
+		internal bool Layout;
+		public IFrameAmbient FrameAmbient { get { return null; } }
+		public void OnAdornmentDirty(bool layout, bool edges) { Layout = layout; }
+		public void SetElementInfo(AdornmentElement element, ElementColor color) { }
+		public void DrawElement(IGraphicsEx gx, AdornmentElement element, ref Rectangle r) { }
+	}
+
+	[Fact]
+	public void SimpleBorderInternalOppositeAsksForLayout()
+	{
+		// A raised internal border reserves four rings, its opposite alone two.
+		SimpleBorder sb = new SimpleBorder(SimpleBorderType.Raised);
+		Host host = new Host();
+		((IAdornment)sb).Host = host;
+		sb.InternalOpposite = true;
+		Assert.True(host.Layout);
 	}
 
 	[Fact]
@@ -158,6 +240,43 @@ public class AdornmentTests
 			Near(255, 255, 255, bmp.GetPixel(20, 15));
 			Near(255, 255, 255, bmp.GetPixel(5, 5));
 		}
+	}
+
+	[Fact]
+	public void SkinColourOfThreePartsIsOpaque()
+	{
+		PaintsRedFrame(Skin("BorderColor\n255,0,0", "4 4 4 4", Pieces, "-1"));
+	}
+
+	[Fact]
+	public void SkinWithoutRegionTablesHasNoPieces()
+	{
+		ImageBorder b = Skin("0", "4 4 4 4", "-1", "-1");
+		Assert.Equal(Size.Empty, b.GetPainter(Color.Red).GetSize(ContentAlignment.TopLeft));
+	}
+
+	[Fact]
+	public void StockShapedSkinWithOnlyMaskRegionsPaints()
+	{
+		ImageBorder b = Skin("RoundedRectStock", "4 4 4 4", "-1", Pieces);
+		b.Color = Color.Red;
+		PaintsRedFrame(b);
+	}
+
+	[Fact]
+	public void SkinWithGapsInItsRegionTableExtractsThePieces()
+	{
+		ImageBorder b = Skin("ExtractBitmaps", "4 4 4 4", "15 9 " + Corners + " 14 64 0 4 4", "-1");
+		b.Color = Color.Red;
+		PaintsRedFrame(b);
+	}
+
+	[Fact]
+	public void SkinWithoutInnerBoundsInsetsByItsCorners()
+	{
+		Rectangle r = new Rectangle(0, 0, 100, 100), outer = r;
+		((IAdornment)Skin("0", "0 0 0 0", Pieces, "-1")).RecalcLayout(AdornmentItem.Default, ref r, ref outer, 0);
+		Assert.Equal(new Rectangle(6, 6, 88, 88), r);
 	}
 
 	[Fact]
