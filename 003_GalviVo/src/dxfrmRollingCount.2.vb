@@ -658,6 +658,7 @@ Partial Public Class dxfrmRollingCount
 
         CustomReport.Dispose()
         m_Document.Dispose()
+        m_chart.Dispose()
 
         GC.Collect()
     End Sub
