@@ -4,25 +4,27 @@ Imports System.Windows.Forms
 
 Public Class PrintTests
 
+    Private Pages As PreviewPageInfo()
+
+    ' Once the preview is up its document is printed again into page images, as its Print button does.
+    Private Sub Preview(ByVal d As PrintPreviewDialog)
+        Dim pc As New PreviewPrintController
+        d.Document.PrintController = pc
+        d.Document.Print()
+        Pages = pc.GetPreviewPageInfo()
+        d.Close()
+    End Sub
+
     <Fact>
     Public Sub ViewerPrintPreviewDrawsTheStripsOnPages()
         Dim dir = StartupTests.FolderWithShots()
-        Dim Pages As PreviewPageInfo() = Nothing
-        ' Once the preview is up its document is printed again into page images, as its Print button does.
-        Dim Preview = Sub(d As PrintPreviewDialog)
-                          Dim pc As New PreviewPrintController
-                          d.Document.PrintController = pc
-                          d.Document.Print()
-                          Pages = pc.GetPreviewPageInfo()
-                          d.Close()
-                      End Sub
         Using f As New dxfrmStartup
             f.Show()
             f.LoadFolder(dir)
             f.GridView1.FocusedRowHandle = 1            ' a.nrt, its fluid kick at 6000 (12.29 s)
             ViewerTests.ViewShot(f, Sub(v)
                                         Using o = BatchKicksAndGraphTests.Acting(Of dxfrmStripChartPrintOptions)(Sub(d) d.DialogResult = DialogResult.OK),
-                                              p = BatchKicksAndGraphTests.Acting(Of PrintPreviewDialog)(Preview)
+                                              p = BatchKicksAndGraphTests.Acting(Of PrintPreviewDialog)(AddressOf Preview)
                                             v.bbiPrint.PerformClick()
                                         End Using
                                     End Sub, False)
@@ -40,14 +42,6 @@ Public Class PrintTests
     <Fact>
     Public Sub RollingCountPrintPreviewDrawsTheLastStrip()
         Dim dir = StartupTests.FolderWithShots()
-        Dim Pages As PreviewPageInfo() = Nothing
-        Dim Preview = Sub(d As PrintPreviewDialog)
-                          Dim pc As New PreviewPrintController
-                          d.Document.PrintController = pc
-                          d.Document.Print()
-                          Pages = pc.GetPreviewPageInfo()
-                          d.Close()
-                      End Sub
         Dim Options = Sub(d As dxfrmStripChartPrintOptions)
                           d.seditStripsPerPage.EditValue = 1D : d.seditSecondsPerStrip.EditValue = 11D
                           d.DialogResult = DialogResult.OK
@@ -58,7 +52,7 @@ Public Class PrintTests
             Using r = BatchKicksAndGraphTests.Acting(Of dxfrmRollingCount)(
                           Sub(c)
                               Using o = BatchKicksAndGraphTests.Acting(Of dxfrmStripChartPrintOptions)(Options),
-                                    p = BatchKicksAndGraphTests.Acting(Of PrintPreviewDialog)(Preview)
+                                    p = BatchKicksAndGraphTests.Acting(Of PrintPreviewDialog)(AddressOf Preview)
                                   c.bbiPrint.PerformClick()
                               End Using
                               c.bbiCancel.PerformClick()
