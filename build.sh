@@ -18,8 +18,12 @@ if [ -n "$need" ]; then
 fi
 
 # The printer's stand-in: a CUPS queue that prints to PDF, so that print previews have a printer.
+# A scheduler that is still starting refuses the queue, so wait until it answers.
 pgrep -x cupsd >/dev/null || cupsd
-lpstat -d 2>/dev/null | grep -q PDF || { lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E && lpadmin -d PDF; } >/dev/null 2>&1
+for i in $(seq 100); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.2; done
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null
+lpadmin -d PDF
+lpstat -d 2>/dev/null | grep -q PDF || { echo "no PDF printer queue"; tail -5 /var/log/cups/error_log 2>/dev/null; }
 
 # The serial line's stand-in needs the modem-line shim (stubs/ptyshim).
 if [ -f stubs/ptyshim/ptyshim.c ]; then
