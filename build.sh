@@ -18,8 +18,9 @@ if [ -n "$need" ]; then
 fi
 
 # The printer's stand-in: a CUPS queue that prints to PDF, so that print previews have a printer.
-# A scheduler that is still starting refuses the queue, so wait until it answers.
-pgrep -x cupsd >/dev/null || cupsd
+# A scheduler that is still starting refuses the queue, so wait until it answers. Only an answer tells that
+# one runs: a scheduler that was killed can linger as a zombie that pgrep still finds.
+lpstat -r 2>/dev/null | grep -q "is running" || cupsd
 for i in $(seq 100); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.2; done
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null
 lpadmin -d PDF
