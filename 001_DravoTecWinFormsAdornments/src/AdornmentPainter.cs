@@ -69,7 +69,7 @@ namespace DravoTec.WinForms.Adornments {
 		}
 
 		internal static Color ReadColor(IDataReader reader) {
-			return ParseColor(reader.b());
+			return ParseColor(reader.ReadString());
 		}
 
 		/// <summary>
@@ -91,7 +91,7 @@ namespace DravoTec.WinForms.Adornments {
 		}
 
 		private static Enum ReadEnum(IDataReader reader, Type enumType) {
-			string text = reader.b();
+			string text = reader.ReadString();
 			return (Enum)Enum.Parse(enumType, text, true);
 		}
 
@@ -104,7 +104,7 @@ namespace DravoTec.WinForms.Adornments {
 			if (reader == null)
 				return;
 			if (path == null)
-				path = reader.a((string)null, name, ".txt", AdornmentResources.c);
+				path = reader.MakeSectionName(null, name, ".txt", AdornmentResources.Culture);
 			if (!reader.Open(path))
 				return;
 
@@ -115,15 +115,15 @@ namespace DravoTec.WinForms.Adornments {
 			// A value containing a comma is a literal colour stored in FillColor; otherwise it
 			// names an ElementColor. Only one of the two fields changes.
 			if ((this.Flags & PainterFlags.BorderColor) != 0) {
-				string colorText = reader.b();
+				string colorText = reader.ReadString();
 				if (colorText.IndexOf(',') == -1)
 					this.BorderColorSource = (ElementColor)Enum.Parse(typeof(ElementColor), colorText, true);
 				else
 					this.FillColor = ParseColor(colorText);
 			}
 
-			this.Caption = reader.b();
-			this.Tooltip = reader.b();
+			this.Caption = reader.ReadString();
+			this.Tooltip = reader.ReadString();
 			this.OuterBounds = ReadRectangle(reader);
 			this.InnerBounds = ReadRectangle(reader);
 			this.LabelBounds = ReadRectangle(reader);
@@ -169,7 +169,7 @@ namespace DravoTec.WinForms.Adornments {
 			if (reader.Open(path)) {
 				flags = (PainterFlags)ReadEnum(reader, typeof(PainterFlags));
 				if ((flags & PainterFlags.InternalRectObj) != 0)
-					reader.b();
+					reader.ReadString();
 				reader.Close();
 			}
 			return flags;

@@ -12,11 +12,11 @@ namespace DravoTec.WinForms.Adornments
         internal AdornmentElement Element;
 
         // --- ElementAdornment ------------------------
-        public ElementAdornment( IDataReader adornInfo )
+        public ElementAdornment( IDataReader reader )
         {
 			// The element is read before the rectangle, so the data must hold them in that order.
-			Element = (AdornmentElement)adornInfo.get();
-			Bounds = AdornmentPainter.ReadRectangle(adornInfo);
+			Element = (AdornmentElement)reader.ReadElement();
+			Bounds = AdornmentPainter.ReadRectangle(reader);
         }
 		// --- Render ----------------------------------
 		public void Render( IAdornmentHost host )

@@ -19,17 +19,17 @@ namespace DravoTec.WinForms.Adornments
 		void Close();
 		int ReadInt32();
 		/// <summary>Reads the next value as a string.</summary>
-		string b();
+		string ReadString();
 		/// <summary>Builds the name of a text section.</summary>
-		string a(string folder, string name, string ext, CultureInfo culture);
+		string MakeSectionName(string folder, string name, string ext, CultureInfo culture);
 		/// <summary>Reads the next value as an AdornmentElement.</summary>
-		object get();
+		object ReadElement();
 	}
 
 	internal static class AdornmentResources
 	{
 		// Section names do not depend on the user's culture.
-		internal static readonly CultureInfo c = CultureInfo.InvariantCulture;
+		internal static readonly CultureInfo Culture = CultureInfo.InvariantCulture;
 	}
 
 	/// <summary>
@@ -125,7 +125,7 @@ namespace DravoTec.WinForms.Adornments
 			return t;
 		}
 
-		public string b()
+		public string ReadString()
 		{
 			return Next(false);
 		}
@@ -135,14 +135,14 @@ namespace DravoTec.WinForms.Adornments
 			return Int32.Parse(Next(true), CultureInfo.InvariantCulture);
 		}
 
-		public string a(string folder, string name, string ext, CultureInfo culture)
+		public string MakeSectionName(string folder, string name, string ext, CultureInfo culture)
 		{
 			return String.Format(culture, "{0}{1}{2}", folder == null ? "" : folder + ".", name, ext);
 		}
 
-		public object get()
+		public object ReadElement()
 		{
-			return Enum.Parse(typeof(AdornmentElement), b(), true);
+			return Enum.Parse(typeof(AdornmentElement), ReadString(), true);
 		}
 
 		public void Dispose()
