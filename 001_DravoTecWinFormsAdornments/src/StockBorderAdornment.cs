@@ -23,9 +23,9 @@ namespace DravoTec.WinForms.Adornments
 		private static BorderImageSet roundImages;
 		private static BorderImageSet squareImages;
 
-		public StockBorderAdornment(IDataReader factory, IDataReader frmFactory, IDataReader buttonFactory, string prefix, string suffix, Bitmap bmp)
+		public StockBorderAdornment(IDataReader factory, IDataReader frmFactory, IDataReader reader, string name, string path, Bitmap bmp)
 		{
-			this.LoadConfig(buttonFactory, prefix, suffix);
+			this.LoadConfig(reader, name, path);
 
 			if((Flags & PainterFlags.InternalRectObj) != 0)
 				Flags |= DefaultLibraries;
@@ -34,9 +34,9 @@ namespace DravoTec.WinForms.Adornments
 				LoadStockImages();
 				Flags |= DefaultLibraries;
 
-				BorderImageSet fixed_borders = (Flags & PainterFlags.RoundedRectStock) != 0 ? roundImages : squareImages;
-				BorderStrip.ApplyImageSet(fixed_borders, false);
-				MaskStrip.ApplyImageSet(fixed_borders, true);
+				BorderImageSet stockImages = (Flags & PainterFlags.RoundedRectStock) != 0 ? roundImages : squareImages;
+				BorderStrip.ApplyImageSet(stockImages, false);
+				MaskStrip.ApplyImageSet(stockImages, true);
 			}
 
 			if((Flags & PainterFlags.ExtractBitmaps) != 0)
@@ -78,16 +78,16 @@ namespace DravoTec.WinForms.Adornments
 
 		#region Base Class Member Overrides
 
-		protected override void LoadCustomData(IDataReader factory)
+		protected override void LoadCustomData(IDataReader reader)
 		{
-			Bitmap res = (Bitmap)factory.ReadResource("ImgBorder.bmp");
-			Bitmap mask = (Bitmap)factory.ReadResource("ImgMask.bmp");
+			Bitmap res = (Bitmap)reader.ReadResource("ImgBorder.bmp");
+			Bitmap mask = (Bitmap)reader.ReadResource("ImgMask.bmp");
 			// Black in the mask bitmap is made transparent so only the shaped area is drawn.
 			mask.MakeTransparent(System.Drawing.Color.Black);
-			BorderStrip = ImageStrip.LoadStrip(factory, res);
+			BorderStrip = ImageStrip.LoadStrip(reader, res);
 			if(BorderStrip == null)
 				BorderStrip = new ImageStrip();
-			MaskStrip = ImageStrip.LoadStrip(factory, mask);
+			MaskStrip = ImageStrip.LoadStrip(reader, mask);
 			// Without its own region table, the mask reuses a copy of the border's regions, so it
 			// must be loaded after the border strip.
 			if(MaskStrip == null)
@@ -97,13 +97,13 @@ namespace DravoTec.WinForms.Adornments
 		private static void LoadStockImages()
 		{
 			// The stock sets are static and shared by every instance; each load replaces them.
-			using(IDataReader fact = new ImageFileReader("Res.", "Stock"))
+			using(IDataReader reader = new ImageFileReader("Res.", "Stock"))
 			{
-				if(fact.Open("Stock.txt"))
+				if(reader.Open("Stock.txt"))
 				{
-					roundImages = new BorderImageSet(fact, "Round");
-					squareImages = new BorderImageSet(fact, "Square");
-					fact.Close();
+					roundImages = new BorderImageSet(reader, "Round");
+					squareImages = new BorderImageSet(reader, "Square");
+					reader.Close();
 				}
 			}
 		}
@@ -126,10 +126,10 @@ namespace DravoTec.WinForms.Adornments
 
 		public override BorderPainterBase CreateLayout()
 		{
-			CornerImageAdornment pin = new CornerImageAdornment(this);
+			CornerImageAdornment layout = new CornerImageAdornment(this);
 			if(this.FillColor.IsEmpty == false)
-				pin.FallbackColor = this.FillColor;
-			return pin;
+				layout.FallbackColor = this.FillColor;
+			return layout;
 		}
 	}
 
@@ -139,12 +139,12 @@ namespace DravoTec.WinForms.Adornments
 		internal Bitmap MaskBitmap;
 		internal Rectangle[] Regions;
 
-		public BorderImageSet(IDataReader factory, string resName)
+		public BorderImageSet(IDataReader reader, string resName)
 		{
-			this.BorderBitmap = (Bitmap)factory.ReadResource(String.Format("ImgBorder{0}.bmp", resName));
-			this.MaskBitmap = (Bitmap)factory.ReadResource(String.Format("ImgMask{0}.bmp", resName));
+			this.BorderBitmap = (Bitmap)reader.ReadResource(String.Format("ImgBorder{0}.bmp", resName));
+			this.MaskBitmap = (Bitmap)reader.ReadResource(String.Format("ImgMask{0}.bmp", resName));
 			this.MaskBitmap.MakeTransparent(System.Drawing.Color.Black);
-			this.Regions = ImageStrip.ReadRegions(factory);
+			this.Regions = ImageStrip.ReadRegions(reader);
 		}
 	}
 
@@ -152,55 +152,55 @@ namespace DravoTec.WinForms.Adornments
 	{
 		private Rectangle[] regions;
 		private Bitmap[] bitmaps;
-		private Bitmap mask;
-		private Bitmap image;
+		private Bitmap bitmap;
+		private Bitmap stockBitmap;
 
-		private ImageStrip(Rectangle[] borders, Bitmap mask)
+		private ImageStrip(Rectangle[] regions, Bitmap bitmap)
 		{
-			this.regions = borders;
-			this.mask = this.image = mask;
+			this.regions = regions;
+			this.bitmap = this.stockBitmap = bitmap;
 		}
 
 		public ImageStrip()
 		{
 		}
 
-		public ImageStrip(ImageStrip t, Bitmap mask) : this(t.regions == null ? null : (Rectangle[])t.regions.Clone(), mask) { }
+		public ImageStrip(ImageStrip other, Bitmap bitmap) : this(other.regions == null ? null : (Rectangle[])other.regions.Clone(), bitmap) { }
 
-		public static Rectangle[] ReadRegions(IDataReader factory)
+		public static Rectangle[] ReadRegions(IDataReader reader)
 		{
-			int count = factory.ReadInt32();
+			int count = reader.ReadInt32();
 			// A count of -1 means the resource has no region table, and callers fall back to a
 			// default strip.
 			if(count == -1)
 				return null;
 
 			Rectangle[] list = new Rectangle[count];
-			int x = factory.ReadInt32(), y = 0;
+			int listed = reader.ReadInt32(), slot = 0;
 
 			// The file stores only the regions that are set, each preceded by its index; the gaps
 			// between are filled with empty rectangles so the array stays indexable by placement.
-			for(int i = 0;i < x;++i)
+			for(int i = 0;i < listed;++i)
 			{
-				int next = factory.ReadInt32();
-				while(y < next)
+				int next = reader.ReadInt32();
+				while(slot < next)
 				{
-					list[y] = Rectangle.Empty;
-					++y;
+					list[slot] = Rectangle.Empty;
+					++slot;
 				}
 
-				list[y++] = new Rectangle(factory.ReadInt32(), factory.ReadInt32(), factory.ReadInt32(), factory.ReadInt32());
+				list[slot++] = new Rectangle(reader.ReadInt32(), reader.ReadInt32(), reader.ReadInt32(), reader.ReadInt32());
 			}
 
 			return list;
 		}
 
-		public static ImageStrip LoadStrip(IDataReader factory, Bitmap mask)
+		public static ImageStrip LoadStrip(IDataReader reader, Bitmap bitmap)
 		{
-			Rectangle[] borders = ReadRegions(factory);
-			if(borders == null)
+			Rectangle[] regions = ReadRegions(reader);
+			if(regions == null)
 				return null;
-			return new ImageStrip(borders, mask);
+			return new ImageStrip(regions, bitmap);
 		}
 
 		public bool IsEmpty
@@ -208,27 +208,27 @@ namespace DravoTec.WinForms.Adornments
 			get { return (this.regions == null); }
 		}
 
-		public void ApplyImageSet(BorderImageSet fb, bool scroll)
+		public void ApplyImageSet(BorderImageSet stock, bool isMask)
 		{
 			// Regions from the strip's own table fill the low slots and the stock set's regions
 			// are placed from slot 15, so both sources share one index space.
 			Rectangle[] borders = new Rectangle[23];
 			if(this.regions != null)
 				Array.Copy(this.regions, 0, borders, 0, this.regions.Length);
-			Array.Copy(fb.Regions, 0, borders, 15, fb.Regions.Length);
+			Array.Copy(stock.Regions, 0, borders, 15, stock.Regions.Length);
 			// The mask strip takes the stock mask bitmap and the border strip takes the stock
 			// border bitmap.
-			this.image = (scroll ? fb.MaskBitmap : fb.BorderBitmap);
+			this.stockBitmap = (isMask ? stock.MaskBitmap : stock.BorderBitmap);
 			this.regions = borders;
 		}
 
-		public BitmapSlice this[CornerPlacement b]
+		public BitmapSlice this[CornerPlacement part]
 		{
 			get
 			{
 				// Only the low five bits of the placement select the region; higher bits are flags
 				// such as Masked and the tiling direction.
-				int idx = (int)b & 0x1f;
+				int idx = (int)part & 0x1f;
 				// A missing region table or an index beyond it yields an empty slice with a null
 				// image, which SetPart treats as nothing to do.
 				if(this.regions == null || idx >= this.regions.Length)
@@ -237,10 +237,10 @@ namespace DravoTec.WinForms.Adornments
 				Bitmap bmp;
 				if(this.bitmaps != null)
 					bmp = this.bitmaps[idx];
-				else if((b & CornerPlacement.Masked) != 0)
-					bmp = this.image;
+				else if((part & CornerPlacement.Masked) != 0)
+					bmp = this.stockBitmap;
 				else
-					bmp = this.mask;
+					bmp = this.bitmap;
 				return new BitmapSlice(this.regions[idx], bmp);
 			}
 		}
@@ -252,11 +252,11 @@ namespace DravoTec.WinForms.Adornments
 
 			do
 			{
-				for(int figth = 0;figth < w;figth++)
-				for(int me = 0;me < h;me++)
+				for(int dx = 0;dx < w;dx++)
+				for(int dy = 0;dy < h;dy++)
 				{
-					Color c = src.GetPixel(figth + left, me + top);
-					dst.SetPixel(x + figth, y + me, c);
+					Color c = src.GetPixel(dx + left, dy + top);
+					dst.SetPixel(x + dx, y + dy, c);
 				}
 
 				if(horizontal)
@@ -267,42 +267,42 @@ namespace DravoTec.WinForms.Adornments
 			while(horizontal ? x < dst.Width : y < dst.Height);
 		}
 
-		public bool SetPart(CornerPlacement b, bool scroll)
+		public bool SetPart(CornerPlacement part, bool stretch)
 		{
-			BitmapSlice pair = this[b];
+			BitmapSlice slice = this[part];
 
-			if(pair.Image == null || pair.Bounds.IsEmpty)
+			if(slice.Image == null || slice.Bounds.IsEmpty)
 				return true;
 
-			Size sz = pair.Bounds.Size, szSrc = sz;
+			Size sz = slice.Bounds.Size, szSrc = sz;
 
-			if(scroll)
+			if(stretch)
 			{
 				int length = 200;
-				if((b & CornerPlacement.TileHorizontal) != 0)
+				if((part & CornerPlacement.TileHorizontal) != 0)
 					sz.Width = length + szSrc.Width - length % szSrc.Width;
-				else if((b & CornerPlacement.TileVertical) != 0)
+				else if((part & CornerPlacement.TileVertical) != 0)
 					sz.Height = length + szSrc.Height - length % szSrc.Height;
 				else
 					return false;
 			}
 
 			Bitmap bmp = new Bitmap(sz.Width, sz.Height);
-			// TileBitmap repeats the region until the destination is full; without scrolling the
+			// TileBitmap repeats the region until the destination is full; without stretching the
 			// destination has the region's own size, so it is copied once.
-			this.TileBitmap(pair.Image, pair.Bounds, bmp, (b & CornerPlacement.TileHorizontal) != 0);
+			this.TileBitmap(slice.Image, slice.Bounds, bmp, (part & CornerPlacement.TileHorizontal) != 0);
 
 			// The per-part bitmap table is built on the first stretched part; indices 15 to 22
-			// keep pointing at the image, all others at the mask, so parts that were not replaced
-			// still resolve to their original source.
+			// keep pointing at the stock bitmap, all others at the strip's own bitmap, so parts
+			// that were not replaced still resolve to their original source.
 			if(this.bitmaps == null)
 			{
 				this.bitmaps = new Bitmap[this.regions.Length];
 				for(int i = 0;i < this.regions.Length;++i)
-					this.bitmaps[i] = (i >= 15 && i <= 22) ? this.image : this.mask;
+					this.bitmaps[i] = (i >= 15 && i <= 22) ? this.stockBitmap : this.bitmap;
 			}
 
-			int idx = (int)b & 0x1f;
+			int idx = (int)part & 0x1f;
 			// The stretched part now lives at the origin of its own bitmap, so its region is
 			// rebound to that bitmap's full size.
 			this.regions[idx] = new Rectangle(0, 0, sz.Width, sz.Height);
@@ -353,7 +353,7 @@ namespace DravoTec.WinForms.Adornments
 		}
 
 		public abstract void DrawSide(IGraphicsEx g, CornerPlacement i, ref Rectangle r);
-		public abstract void DrawSideRepeated(IGraphicsEx g, CornerPlacement i, ref Rectangle r, int borderCount, bool isUpDown);
+		public abstract void DrawSideRepeated(IGraphicsEx g, CornerPlacement i, ref Rectangle r, int tileMode, bool horizontal);
 		public abstract Size MeasurePart(CornerPlacement i);
 		public abstract void PaintBorder(ref PaintInfo painter, ref Rectangle contentRect);
 
@@ -442,21 +442,21 @@ namespace DravoTec.WinForms.Adornments
 			return ia;
 		}
 
-		internal void SetTint(AdornmentPainter m, Color tgPaint)
+		internal void SetTint(AdornmentPainter m, Color colorExternal)
 		{
-			Color drawing;
+			Color color;
 			// With MaskExternal the colour passed by the caller wins; otherwise the ambient
 			// element colour is used only while no fallback colour is set.
 			if(m != null && (m.Flags & PainterFlags.MaskExternal) != 0)
-				drawing = tgPaint;
+				color = colorExternal;
 			else if(m != null && this.FrameAmbient != null && this.FallbackColor.IsEmpty)
-				drawing = ((IAmbientDisplay)this.FrameAmbient).GetElementColor(m.BorderColorSource);
+				color = ((IAmbientDisplay)this.FrameAmbient).GetElementColor(m.BorderColorSource);
 			else
-				drawing = this.FallbackColor;
+				color = this.FallbackColor;
 
 			// The cached attributes are rebuilt only when the resolved colour changes, which
 			// avoids a new ImageAttributes on every paint.
-			if(drawing != this.Tint && ColorAttributes != null)
+			if(color != this.Tint && ColorAttributes != null)
 			{
 				ColorAttributes.Dispose();
 				ColorAttributes = null;
@@ -464,8 +464,8 @@ namespace DravoTec.WinForms.Adornments
 
 			if(ColorAttributes == null)
 			{
-				this.Tint = drawing;
-				this.ColorAttributes = CreateTintAttributes(drawing);
+				this.Tint = color;
+				this.ColorAttributes = CreateTintAttributes(color);
 			}
 		}
 
