@@ -8,9 +8,7 @@ using DravoTec.WinForms.Internal;
 
 namespace DravoTec.WinForms.Adornments
 {
-	#region System.Adornments
-
-	internal sealed class StockBorderAdornment : AdornmentPainter , System.IDisposable
+	internal sealed class StockBorderAdornment : AdornmentPainter, IDisposable
 	{
 		private const PainterFlags StockShapeMask = (PainterFlags)0x50;
 		private const PainterFlags DefaultLibraries = (PainterFlags)0x3000000;
@@ -83,7 +81,7 @@ namespace DravoTec.WinForms.Adornments
 			Bitmap res = (Bitmap)reader.ReadResource("ImgBorder.bmp");
 			Bitmap mask = (Bitmap)reader.ReadResource("ImgMask.bmp");
 			// Black in the mask bitmap is made transparent so only the shaped area is drawn.
-			mask.MakeTransparent(System.Drawing.Color.Black);
+			mask.MakeTransparent(Color.Black);
 			BorderStrip = ImageStrip.LoadStrip(reader, res);
 			if(BorderStrip == null)
 				BorderStrip = new ImageStrip();
@@ -117,7 +115,7 @@ namespace DravoTec.WinForms.Adornments
 			// Do not really dispose here
 		}
 
-		void System.IDisposable.Dispose()
+		void IDisposable.Dispose()
 		{
 			Dispose();
 		}
@@ -143,7 +141,7 @@ namespace DravoTec.WinForms.Adornments
 		{
 			this.BorderBitmap = (Bitmap)reader.ReadResource(String.Format("ImgBorder{0}.bmp", resName));
 			this.MaskBitmap = (Bitmap)reader.ReadResource(String.Format("ImgMask{0}.bmp", resName));
-			this.MaskBitmap.MakeTransparent(System.Drawing.Color.Black);
+			this.MaskBitmap.MakeTransparent(Color.Black);
 			this.Regions = ImageStrip.ReadRegions(reader);
 		}
 	}
@@ -427,14 +425,10 @@ namespace DravoTec.WinForms.Adornments
 			ColorMatrix matrix = new ColorMatrix();
 			// Each channel is scaled by the tint component, so white pixels take the tint colour
 			// and black stays black; alpha 128 halves the opacity.
-			matrix.Matrix00 
-				= trColor.R / 255F;
-			matrix.Matrix11 
-				= trColor.G / 255F;
-			matrix.Matrix22 
-				= trColor.B / 255F;
-			matrix.Matrix33 
-				= trColor.A / 255F;
+			matrix.Matrix00 = trColor.R / 255F;
+			matrix.Matrix11 = trColor.G / 255F;
+			matrix.Matrix22 = trColor.B / 255F;
+			matrix.Matrix33 = trColor.A / 255F;
 			// Tile wrapping keeps the edges of stretched pieces from blending with transparent
 			// pixels outside the source.
 			ia.SetWrapMode(WrapMode.Tile);
@@ -501,14 +495,14 @@ namespace DravoTec.WinForms.Adornments
 
 		#region IBorderPainter Members
 
-		void DravoTec.WinForms.Internal.IBorderPainter.DrawCorner(System.Drawing.Graphics g, System.Drawing.Point position, System.Drawing.ContentAlignment corner)
+		void IBorderPainter.DrawCorner(Graphics g, Point position, ContentAlignment corner)
 		{
 			CornerPlacement part = this.ToPlacement(corner);
 			Rectangle r = new Rectangle(position, this.MeasurePart(part));
 			this.DrawSide(new GraphicsEx(g), part, ref r);
 		}
 
-		void DravoTec.WinForms.Internal.IBorderPainter.DrawMiddle(System.Drawing.Graphics g, System.Drawing.Rectangle r, System.Drawing.ContentAlignment middle)
+		void IBorderPainter.DrawMiddle(Graphics g, Rectangle r, ContentAlignment middle)
 		{
 			// Top and bottom middles repeat horizontally; the left and right ones repeat
 			// vertically.
@@ -516,14 +510,14 @@ namespace DravoTec.WinForms.Adornments
 			this.DrawSideRepeated(new GraphicsEx(g), this.ToPlacement(middle), ref r, 1, isHorizontal);
 		}
 
-		Size DravoTec.WinForms.Internal.IBorderPainter.GetSize(System.Drawing.ContentAlignment alignment)
+		Size IBorderPainter.GetSize(ContentAlignment alignment)
 		{
 			return this.MeasurePart(this.ToPlacement(alignment));
 		}
 
 		#endregion
 
-		private CornerPlacement ToPlacement(System.Drawing.ContentAlignment alignment)
+		private CornerPlacement ToPlacement(ContentAlignment alignment)
 		{
 			switch(alignment)
 			{
@@ -540,5 +534,4 @@ namespace DravoTec.WinForms.Adornments
 			return default(CornerPlacement);
 		}
 	}
-	#endregion
 }
