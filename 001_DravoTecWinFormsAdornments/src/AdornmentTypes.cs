@@ -39,13 +39,13 @@ namespace DravoTec.WinForms.Adornments
 	[Flags]
 	internal enum CornerPlacement
 	{
-		FirstPart = 0, TopMiddle = 0 | TileHorizontal, MiddleLeft2 = 1, MiddleRight2 = 2, Start = 3 | TileVertical,
-		End = 4 | TileVertical | Right2, TopCenter2 = 5 | Bottom2, BottomMiddle = 6 | TileHorizontal, BottomCenter2 = 7,
+		FirstPart = 0, TopMiddle = 0 | TileHorizontal, TopLeft = 1, TopRight = 2, MiddleLeft = 3 | TileVertical,
+		MiddleRight = 4 | TileVertical | Right2, BottomLeft = 5 | Bottom2, BottomMiddle = 6 | TileHorizontal, BottomRight = 7,
 		VerticalTop = 8, VerticalMiddle = 9, VerticalBottom = 10, HorizontalLeft = 11, HorizontalMiddle = 12, HorizontalRight = 13,
-		TopLeft2 = 14,
+		ExternalTopLeft = 14,
 		InnerTopLeft = 15 | Masked, InnerTopRight = 16 | Masked, InnerBottomLeft = 17 | Masked | Bottom2, InnerBottomRight = 18 | Masked,
 		ExtraTop = 19 | Masked, ExtraLeft = 20 | Masked, ExtraRight = 21 | Masked | Right2, ExtraBottom = 22 | Masked,
-		TopRight2 = 23 | Right2, BottomLeft2 = 24 | Bottom2, BottomRight2 = 25 | Right2 | Bottom2,
+		ExternalTopRight = 23 | Right2, ExternalBottomLeft = 24 | Bottom2, ExternalBottomRight = 25 | Right2 | Bottom2,
 		Masked = 0x20, TileHorizontal = 0x40, TileVertical = 0x80,
 		Top2 = 0x100, Center2 = 0x200, Right2 = 0x400, Bottom2 = 0x800, Left2 = 0x1000
 	}

@@ -206,10 +206,10 @@ namespace DravoTec.WinForms.Adornments
 		{
 			System.Drawing.Imaging.ImageAttributes imageAttr = BorderPainterBase.CreateTintAttributes( pi.adornmentInfo.clrExternal );
 			IGraphicsEx gr = pi.gx;
-			DrawCorner( gr, CornerPlacement.TopLeft2, new Point( 0, 0 ), imageAttr );
-			DrawCorner( gr, CornerPlacement.TopRight2, new Point( r.Right, 0 ), imageAttr );
-			DrawCorner( gr, CornerPlacement.BottomLeft2, new Point( 0, r.Bottom ), imageAttr );
-			DrawCorner( gr, CornerPlacement.BottomRight2, new Point( r.Right, r.Bottom ), imageAttr );
+			DrawCorner( gr, CornerPlacement.ExternalTopLeft, new Point( 0, 0 ), imageAttr );
+			DrawCorner( gr, CornerPlacement.ExternalTopRight, new Point( r.Right, 0 ), imageAttr );
+			DrawCorner( gr, CornerPlacement.ExternalBottomLeft, new Point( 0, r.Bottom ), imageAttr );
+			DrawCorner( gr, CornerPlacement.ExternalBottomRight, new Point( r.Right, r.Bottom ), imageAttr );
 			// The tint attributes are created per call and disposed here after all four corners
 			// are drawn.
 			imageAttr.Dispose();
@@ -263,31 +263,31 @@ namespace DravoTec.WinForms.Adornments
 			{
 				if ( part == CornerPlacement.Bottom2 )
 				{
-					first = CornerPlacement.TopCenter2;
-					second = CornerPlacement.BottomCenter2;
+					first = CornerPlacement.BottomLeft;
+					second = CornerPlacement.BottomRight;
 				}
 				else if ( part == CornerPlacement.Left2 )
 				{
-					first = CornerPlacement.MiddleLeft2;
-					second = CornerPlacement.TopCenter2;
+					first = CornerPlacement.TopLeft;
+					second = CornerPlacement.BottomLeft;
 				}
 				else if ( part == CornerPlacement.Right2 )
 				{
-					first = CornerPlacement.MiddleRight2;
-					second = CornerPlacement.BottomCenter2;
+					first = CornerPlacement.TopRight;
+					second = CornerPlacement.BottomRight;
 				}
 				else
 					return new Size( 0, 0 );
 			}
 			else if ( part == CornerPlacement.Top2 )
 			{
-				first = CornerPlacement.MiddleLeft2;
-				second = CornerPlacement.MiddleRight2;
+				first = CornerPlacement.TopLeft;
+				second = CornerPlacement.TopRight;
 			}
 			else if ( part == CornerPlacement.Center2 )
 			{
-				first = CornerPlacement.Start;
-				second = CornerPlacement.End;
+				first = CornerPlacement.MiddleLeft;
+				second = CornerPlacement.MiddleRight;
 			}
 			else
 				return new Size( 0, 0 );

@@ -294,7 +294,7 @@ namespace DravoTec.WinForms.Adornments {
 			// A side with no height draws nothing, but its part height is still returned so the
 			// caller's offsets stay consistent.
 			if (rc.Height > 0) {
-				int offset = (part == CornerPlacement.Start) ? source.ClientBounds.Left : source.ClientBounds.Width;
+				int offset = (part == CornerPlacement.MiddleLeft) ? source.ClientBounds.Left : source.ClientBounds.Width;
 
 				// Right-side parts are placed to the left of the given X, which is the exterior's
 				// right edge.
@@ -666,14 +666,14 @@ namespace DravoTec.WinForms.Adornments {
 			r.Baseline		= rc.Top;
 			r.BackColor		= ai.clrBack;
 			r.ExternalColor	= ai.clrExternal;
-			r.TopLeft		= CornerPlacement.MiddleLeft2;
+			r.TopLeft		= CornerPlacement.TopLeft;
 			r.TopEdge		= CornerPlacement.TopMiddle;
-			r.TopRight		= CornerPlacement.MiddleRight2;
-			r.BottomLeft	= CornerPlacement.TopCenter2;
+			r.TopRight		= CornerPlacement.TopRight;
+			r.BottomLeft	= CornerPlacement.BottomLeft;
 			r.BottomEdge	= CornerPlacement.BottomMiddle;
-			r.BottomRight	= CornerPlacement.BottomCenter2;
-			r.LeftEdge		= CornerPlacement.Start;
-			r.RightEdge		= CornerPlacement.End;
+			r.BottomRight	= CornerPlacement.BottomRight;
+			r.LeftEdge		= CornerPlacement.MiddleLeft;
+			r.RightEdge		= CornerPlacement.MiddleRight;
 			this.PaintEdges(ref pi, ref rc, ref r);
 
 			if (renderLayers && (ai.host != null) && (this.source.Layers != null)) {

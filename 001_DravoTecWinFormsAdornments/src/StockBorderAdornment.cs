@@ -51,9 +51,9 @@ namespace DravoTec.WinForms.Adornments
 
 			// Only sides with a non-zero client margin get a stretched edge piece.
 			if(ClientBounds.Left != 0)
-				this.ScalePart(CornerPlacement.Start);
+				this.ScalePart(CornerPlacement.MiddleLeft);
 			if(ClientBounds.Right != 0)
-				this.ScalePart(CornerPlacement.End);
+				this.ScalePart(CornerPlacement.MiddleRight);
 			if(ClientBounds.Top != 0)
 				this.ScalePart(CornerPlacement.TopMiddle);
 			if(ClientBounds.Bottom != 0)
@@ -358,9 +358,9 @@ namespace DravoTec.WinForms.Adornments
 		internal void AdjustBounds(ref Rectangle outsideRect, AdornmentPainter manager)
 		{
 			if(manager.ClientBounds.Top > 0)
-				outsideRect.Width -= (outsideRect.Width - this.MeasurePart(CornerPlacement.MiddleLeft2).Width - this.MeasurePart(CornerPlacement.MiddleRight2).Width) % manager.ClientBounds.Top;
+				outsideRect.Width -= (outsideRect.Width - this.MeasurePart(CornerPlacement.TopLeft).Width - this.MeasurePart(CornerPlacement.TopRight).Width) % manager.ClientBounds.Top;
 			if(manager.ClientBounds.Left > 0)
-				outsideRect.Height -= (outsideRect.Height - this.MeasurePart(CornerPlacement.MiddleLeft2).Height - this.MeasurePart(CornerPlacement.TopCenter2).Height) % manager.ClientBounds.Left;
+				outsideRect.Height -= (outsideRect.Height - this.MeasurePart(CornerPlacement.TopLeft).Height - this.MeasurePart(CornerPlacement.BottomLeft).Height) % manager.ClientBounds.Left;
 		}
 
 		internal Rectangle OffsetBounds(ref Rectangle outer, ref Rectangle inner)
@@ -521,14 +521,14 @@ namespace DravoTec.WinForms.Adornments
 		{
 			switch(alignment)
 			{
-				case ContentAlignment.TopLeft: return CornerPlacement.MiddleLeft2;
+				case ContentAlignment.TopLeft: return CornerPlacement.TopLeft;
 				case ContentAlignment.TopCenter: return CornerPlacement.TopMiddle;
-				case ContentAlignment.TopRight: return CornerPlacement.MiddleRight2;
-				case ContentAlignment.MiddleLeft: return CornerPlacement.Start;
-				case ContentAlignment.MiddleRight: return CornerPlacement.End;
-				case ContentAlignment.BottomLeft: return CornerPlacement.TopCenter2;
+				case ContentAlignment.TopRight: return CornerPlacement.TopRight;
+				case ContentAlignment.MiddleLeft: return CornerPlacement.MiddleLeft;
+				case ContentAlignment.MiddleRight: return CornerPlacement.MiddleRight;
+				case ContentAlignment.BottomLeft: return CornerPlacement.BottomLeft;
 				case ContentAlignment.BottomCenter: return CornerPlacement.BottomMiddle;
-				case ContentAlignment.BottomRight: return CornerPlacement.BottomCenter2;
+				case ContentAlignment.BottomRight: return CornerPlacement.BottomRight;
 			}
 			// Alignments that are not mapped fall back to the default placement.
 			return default(CornerPlacement);
