@@ -18,8 +18,6 @@ namespace DravoTec.WinForms.Adornments {
 		internal const string MaskImageFile = "mask01.bmp";
 		internal const string MaskExtImageFile = "maskExt01.bmp";
 
-		// paint flag: edges are rendered into a temporary bitmap first
-		private const int BufferedPaint = 256;
 		// painter flags that make the border color follow the background element
 		private const PainterFlags BackgroundColorFlags = (PainterFlags)3072;
 
@@ -229,7 +227,7 @@ namespace DravoTec.WinForms.Adornments {
 			// Buffered mode paints the edge into a temporary bitmap whose origin is (0,0) and
 			// whose height is the tallest of the three parts. The baseline becomes that height and
 			// the top floor becomes zero, so bottom parts are aligned inside the bitmap.
-			if (((int)pi.paintBar & BufferedPaint) != 0) {
+			if ((pi.paintBar & PaintBar.BufferedPaint) != 0) {
 				height = Math.Max(Math.Max(szLeft.Height, szMiddle.Height), szRight.Height);
 				bmp = new Bitmap(rcExterior.Width, height);
 				prevGraphics = pi.gx;
@@ -306,7 +304,7 @@ namespace DravoTec.WinForms.Adornments {
 				IGraphicsEx prevGraphics = null;
 				Point loc = rc.Location;
 
-				if (((int)pi.paintBar & BufferedPaint) != 0) {
+				if ((pi.paintBar & PaintBar.BufferedPaint) != 0) {
 					bmp = new Bitmap(size.Width, rc.Height);
 					prevGraphics = pi.gx;
 					Graphics gx = Graphics.FromImage(bmp);

@@ -256,10 +256,10 @@ namespace DravoTec.WinForms.Adornments
         }
       }
       // Background is painted only for internal dock borders whose colour differs from the outer
-      // colour and is not transparent, and only when bit 4 of paintBar is set. The public Draw
+      // colour and is not transparent, and only when paintBar has DockBackground. The public Draw
       // sets bNoBack, so it depends on this too.
       bool bPaintBack = ai.dockBorder == DockBorder.Internal && ai.clrBack != ai.clrExternal && ai.clrBack != Color.Transparent;
-      if (!ai.bNoBack || (bPaintBack && ((int) pi.paintBar & 4) != 0))
+      if (!ai.bNoBack || (bPaintBack && (pi.paintBar & PaintBar.DockBackground) != 0))
         AdornmentHelpers.FillBackground(ref pi, ref r, pi.adornmentBack, ai.clrBack);
       // The edge has already changed r, so the caller must not adjust it again.
       return AdornmentFlags.adNoAdjustNeeded;
