@@ -46,19 +46,19 @@ namespace DravoTec.WinForms.Adornments {
 			// Several enum values reuse the resource folder of a base style. The painter lookup in
 			// SetBorder uses imageBorderType, so these entries load the Arch, Solid or Rounded
 			// images under their own resource name.
-			borderList[ 3].imageBorderType	= ImageBorderType.Arch;
-			borderList[ 4].imageBorderType	= ImageBorderType.Arch;
-			borderList[ 5].imageBorderType	= ImageBorderType.Arch;
-			borderList[ 7].imageBorderType	= ImageBorderType.Solid;
-			borderList[ 8].imageBorderType	= ImageBorderType.Solid;
-			borderList[ 9].imageBorderType	= ImageBorderType.Solid;
-			borderList[10].imageBorderType	= ImageBorderType.Solid;
-			borderList[11].imageBorderType	= ImageBorderType.Solid;
-			borderList[12].imageBorderType	= ImageBorderType.Solid;
-			borderList[13].imageBorderType	= ImageBorderType.Solid;
-			borderList[17].imageBorderType	= ImageBorderType.Rounded;
-			borderList[18].imageBorderType	= ImageBorderType.Rounded;
-			borderList[19].imageBorderType	= ImageBorderType.Rounded;
+			borderList[(int)ImageBorderType.ArchShadow].imageBorderType = ImageBorderType.Arch;
+			borderList[(int)ImageBorderType.ArchLine].imageBorderType = ImageBorderType.Arch;
+			borderList[(int)ImageBorderType.ArchDouble].imageBorderType = ImageBorderType.Arch;
+			borderList[(int)ImageBorderType.SolidShadow].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearHorizontal].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearVertical].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearDiagonalDown].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearDiagonalUp].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.SolidLine].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.SolidDouble].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.RoundedShadowLine].imageBorderType = ImageBorderType.Rounded;
+			borderList[(int)ImageBorderType.RoundedLine].imageBorderType = ImageBorderType.Rounded;
+			borderList[(int)ImageBorderType.RoundedDouble].imageBorderType = ImageBorderType.Rounded;
 		}
 
 		/// <summary>
