@@ -75,12 +75,12 @@ namespace DravoTec.WinForms.Adornments {
 			return "Image Skin";
 		}
 
-		void IPersistable.Serialize(bool read, IPersistBase pythia) {
+		void IPersistable.Serialize(bool read, IPersistBase pb) {
 			// When reading, the type and color are restored first and then SetBorder rebuilds the
 			// layout. SetBorder keeps the color that was just read because it saves FallbackColor
 			// before rebuilding.
-			borderType = (ImageBorderType)pythia.Serialize("Type", borderType, ImageBorderType.RoundedShadow);
-			pythia.Serialize("Color", ref imageBorder.FallbackColor);
+			borderType = (ImageBorderType)pb.Serialize("Type", borderType, ImageBorderType.RoundedShadow);
+			pb.Serialize("Color", ref imageBorder.FallbackColor);
 
 			if(read) {
 				this.SetBorder(borderType, true);
@@ -126,9 +126,9 @@ namespace DravoTec.WinForms.Adornments {
 			// Only .resources files are accepted. Any other extension leaves the painter null and
 			// ends in the exception below.
 			if (extension == ".resources") {
-				ImageFileReader resAssy	= new ImageFileReader(null, fileName);
-				painter = new StockBorderAdornment(resAssy, null, resAssy, BorderImageFile, Path.GetFileNameWithoutExtension(fileName) + ".txt", null);
-				resAssy.Dispose();
+				ImageFileReader reader	= new ImageFileReader(null, fileName);
+				painter = new StockBorderAdornment(reader, null, reader, BorderImageFile, Path.GetFileNameWithoutExtension(fileName) + ".txt", null);
+				reader.Dispose();
 			}
 
 			if (painter != null) {
@@ -942,11 +942,11 @@ namespace DravoTec.WinForms.Adornments {
 		}
 
 		private void RecalcInternalRect(ref Rectangle rc) {
-			IAdornment	pf	= this.imageBorder.Adornment;
+			IAdornment	adornment	= this.imageBorder.Adornment;
 
-			if (pf != null) {
+			if (adornment != null) {
 				Rectangle	rect		= rc;
-				pf.RecalcLayout(AdornmentItem.Default, ref rc, ref rect, 0);
+				adornment.RecalcLayout(AdornmentItem.Default, ref rc, ref rect, 0);
 				return;
 			}
 
