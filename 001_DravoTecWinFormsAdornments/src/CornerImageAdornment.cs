@@ -64,11 +64,11 @@ namespace DravoTec.WinForms.Adornments
 			imageWidth = imageRect.Width;
 			imageHeight = imageRect.Height;
 
-			bool b_tileMask = false;
+			bool tileMask = false;
 			// A tiled mask needs both the MaskScale flag and a nonzero tile mode; otherwise the
 			// mask is stretched once over the side.
 			if ( (Flags & PainterFlags.MaskScale) != 0 && tileMode != 0 )
-				b_tileMask = true;
+				tileMask = true;
 			else if ( horizontal )
 				gr.DrawImage( mask.Image, r, maskX + 1, maskY, maskWidth - 2, maskHeight,
 					GraphicsUnit.Pixel, ColorAttributes );
@@ -92,11 +92,11 @@ namespace DravoTec.WinForms.Adornments
 
 			int x = r.Left, y = r.Top, limit;
 			// Tiles keep the slice's own size; only the last one is cut down.
-			Rectangle dest = b_tileMask ? new Rectangle( x, y, maskWidth, maskHeight )
+			Rectangle dest = tileMask ? new Rectangle( x, y, maskWidth, maskHeight )
 				: new Rectangle( x, y, imageRect.Width, imageRect.Height );
 			if ( horizontal )
 			{
-				if ( b_tileMask )
+				if ( tileMask )
 				{
 					// Whole tiles are drawn while one still fits; with r.Width 50 and mask width
 					// 20, two land at offsets 0 and 20, and the remaining 10 px become a partial
@@ -142,7 +142,7 @@ namespace DravoTec.WinForms.Adornments
 			}
 			else
 			{
-				if ( b_tileMask )
+				if ( tileMask )
 				{
 					limit = r.Bottom - maskHeight;
 					while ( y <= limit )
@@ -204,7 +204,7 @@ namespace DravoTec.WinForms.Adornments
 		/// </summary>
 		override public void PaintBorder( ref PaintInfo pi, ref Rectangle r )
 		{
-			System.Drawing.Imaging.ImageAttributes imageAttr = BorderPainterBase.CreateTintAttributes( pi.adornmentInfo.clrExternal );
+			ImageAttributes imageAttr = BorderPainterBase.CreateTintAttributes( pi.adornmentInfo.clrExternal );
 			IGraphicsEx gr = pi.gx;
 			DrawCorner( gr, CornerPlacement.ExternalTopLeft, new Point( 0, 0 ), imageAttr );
 			DrawCorner( gr, CornerPlacement.ExternalTopRight, new Point( r.Right, 0 ), imageAttr );
@@ -238,7 +238,7 @@ namespace DravoTec.WinForms.Adornments
 		#endregion
 
 		#region -- MeasurePart ---------------------------
-		override public System.Drawing.Size MeasurePart( CornerPlacement part )
+		override public Size MeasurePart( CornerPlacement part )
 		{
 			ImageStrip strip;
 			// Sizes come from the image strip, or from the mask strip when the image strip is
@@ -259,7 +259,7 @@ namespace DravoTec.WinForms.Adornments
 			}
 
 			CornerPlacement first, second;
-			if ( (int)part > 512 )
+			if ( part > CornerPlacement.Center2 )
 			{
 				if ( part == CornerPlacement.Bottom2 )
 				{
