@@ -32,7 +32,7 @@ namespace DravoTec.WinForms.Adornments
     }
 
     // DravoTec.WinForms.Internal.IPersistable.Serialize
-    void IPersistable.Serialize(bool bSave, IPersistBase pb)
+    void IPersistable.Serialize(bool load, IPersistBase pb)
     {
       // Type uses the returned value instead of a ref; Color has no default, so it is always
       // written.
@@ -156,87 +156,87 @@ namespace DravoTec.WinForms.Adornments
     {
       if (FType != SimpleBorderType.None)
       {
-        DockArea par = (DockArea) ai.nParam;
-        BorderCoreFlag flagsS = this.CalcEdgeFlags(item, par);
-        BorderCoreType typeS = this.GetCoreBorderType();
-        Color colorS = this.Color;
-        if (colorS.IsEmpty)
-          colorS = ai.clrExternal;
+        DockArea dock = (DockArea) ai.nParam;
+        BorderCoreFlag flags = this.CalcEdgeFlags(item, dock);
+        BorderCoreType type = this.GetCoreBorderType();
+        Color color = this.Color;
+        if (color.IsEmpty)
+          color = ai.clrExternal;
         switch (item)
         {
           case AdornmentItem.Default:
-            SimpleBorderCore.DrawEdge(gx, ref r, typeS, flagsS, colorS, false);
+            SimpleBorderCore.DrawEdge(gx, ref r, type, flags, color, false);
             break;
           case AdornmentItem.Margins:
           {
             // Scratch rectangle starts empty so CalcEdge leaves only the inset; negating its size
             // gives the edge thickness on each axis.
-            Rectangle rectangle1 = new Rectangle(0, 0, 0, 0);
-            Rectangle rectangleS = r;
-            bool flag = true;
-            int widthSOuter;
-            int heightSOuter;
+            Rectangle inset = new Rectangle(0, 0, 0, 0);
+            Rectangle strip = r;
+            bool widen = true;
+            int width;
+            int height;
             // Etched and Bump look the same from either side, so Swap is cleared for them and they
             // are not widened to meet an outer adornment.
-            if (typeS == (BorderCoreType.RaisedInner | BorderCoreType.SunkenOuter) || typeS == (BorderCoreType.SunkenInner | BorderCoreType.RaisedOuter))
+            if (type == (BorderCoreType.RaisedInner | BorderCoreType.SunkenOuter) || type == (BorderCoreType.SunkenInner | BorderCoreType.RaisedOuter))
             {
-              flag = false;
-              flagsS &= ~BorderCoreFlag.Swap;
+              widen = false;
+              flags &= ~BorderCoreFlag.Swap;
             }
-            else if ((typeS & BorderCoreType.Flat) == 0)
-              flagsS |= BorderCoreFlag.Swap;
+            else if ((type & BorderCoreType.Flat) == 0)
+              flags |= BorderCoreFlag.Swap;
             else
-              flagsS &= ~BorderCoreFlag.Swap;
-            SimpleBorderCore.CalcEdge(ref rectangle1, typeS, flagsS, true);
-            widthSOuter = -rectangle1.Width;
-            heightSOuter = -rectangle1.Height;
+              flags &= ~BorderCoreFlag.Swap;
+            SimpleBorderCore.CalcEdge(ref inset, type, flags, true);
+            width = -inset.Width;
+            height = -inset.Height;
             // For a vertical dock the strip runs down the inner side of the area: Left pins it to
             // the right edge, Right keeps the left edge. Top and Bottom do the same vertically.
-            if (AdornmentHelpers.IsVertical(par))
+            if (AdornmentHelpers.IsVertical(dock))
             {
-              if (par == DockArea.Left)
-                rectangleS.X = rectangleS.Right - widthSOuter;
-              rectangleS.Width = widthSOuter;
+              if (dock == DockArea.Left)
+                strip.X = strip.Right - width;
+              strip.Width = width;
             }
             else
             {
-              if (par == DockArea.Top)
-                rectangleS.Y = rectangleS.Bottom - heightSOuter;
-              rectangleS.Height = heightSOuter;
+              if (dock == DockArea.Top)
+                strip.Y = strip.Bottom - height;
+              strip.Height = height;
             }
             // The strip is stretched along its length by the outer adornment's insets so it meets
             // that frame's corners. With an outer double edge, the vertical case grows by 2 above
             // and 2 below.
-            if (ai.adornmentOutside != null && flag)
+            if (ai.adornmentOutside != null && widen)
             {
-              int widthInOuter;
-              int heightInOuter;
-              ai.adornmentOutside.GetInternalOffset((IAdornment) this, par, out widthInOuter, out heightInOuter);
-              if (AdornmentHelpers.IsVertical(par))
+              int before;
+              int after;
+              ai.adornmentOutside.GetInternalOffset((IAdornment) this, dock, out before, out after);
+              if (AdornmentHelpers.IsVertical(dock))
               {
-                rectangleS.Y -= widthInOuter;
-                rectangleS.Height += widthInOuter + heightInOuter;
+                strip.Y -= before;
+                strip.Height += before + after;
               }
               else
               {
-                rectangleS.X -= widthInOuter;
-                rectangleS.Width += widthInOuter + heightInOuter;
+                strip.X -= before;
+                strip.Width += before + after;
               }
             }
-            SimpleBorderCore.DrawEdge(gx, ref rectangleS, typeS, flagsS, colorS, false);
+            SimpleBorderCore.DrawEdge(gx, ref strip, type, flags, color, false);
             // The consumed thickness is taken off the side facing the chart, so r shrinks by the
             // same amount the strip covered.
-            if (AdornmentHelpers.IsVertical(par))
+            if (AdornmentHelpers.IsVertical(dock))
             {
-              if (par == DockArea.Right)
-                r.X += widthSOuter;
-              r.Width -= widthSOuter;
+              if (dock == DockArea.Right)
+                r.X += width;
+              r.Width -= width;
             }
             else
             {
-              if (par == DockArea.Bottom)
-                r.Y += heightSOuter;
-              r.Height -= heightSOuter;
+              if (dock == DockArea.Bottom)
+                r.Y += height;
+              r.Height -= height;
             }
             break;
           }
@@ -247,10 +247,10 @@ namespace DravoTec.WinForms.Adornments
             // opposite edge first, then the normal edge inside it, giving a two-ring border.
             // RecalcLayout insets twice to match.
             if (FInternalOpposite)
-              typeS = typeOpposite;
-            else if ((typeS & BorderCoreType.Flat) == 0)
-              SimpleBorderCore.DrawEdge(gx, ref r, typeOpposite, flagsS, colorS, false);
-            SimpleBorderCore.DrawEdge(gx, ref r, typeS, flagsS, colorS, false);
+              type = typeOpposite;
+            else if ((type & BorderCoreType.Flat) == 0)
+              SimpleBorderCore.DrawEdge(gx, ref r, typeOpposite, flags, color, false);
+            SimpleBorderCore.DrawEdge(gx, ref r, type, flags, color, false);
             break;
           }
         }
@@ -265,12 +265,12 @@ namespace DravoTec.WinForms.Adornments
       return AdornmentFlags.adNoAdjustNeeded;
     }
 
-    void IAdornment.RecalcLayout(AdornmentItem item, ref Rectangle r, ref Rectangle ra, int nParam)
+    void IAdornment.RecalcLayout(AdornmentItem item, ref Rectangle r, ref Rectangle rLayout, int nParam)
     {
       if (FType == SimpleBorderType.None)
         return;
-      DockArea aType = (DockArea) nParam;
-      BorderCoreFlag borderCoreFlag = this.CalcEdgeFlags(item, aType);
+      DockArea dock = (DockArea) nParam;
+      BorderCoreFlag borderCoreFlag = this.CalcEdgeFlags(item, dock);
       BorderCoreType borderCoreType = this.GetCoreBorderType();
       Rectangle rectangle = r;
       // These Swap rules must match the ones in Draw's Margins case, or the space reserved here
@@ -282,30 +282,30 @@ namespace DravoTec.WinForms.Adornments
       {
         // For Left and Top docks the inset must come only from the far side, so the origin is
         // restored and only the size shrinks.
-        if (aType == DockArea.Left)
+        if (dock == DockArea.Left)
           r.X = rectangle.X;
-        else if (aType == DockArea.Top)
+        else if (dock == DockArea.Top)
           r.Y = rectangle.Y;
       }
       else if (item == AdornmentItem.Internal && !FInternalOpposite && (borderCoreType & BorderCoreType.Flat) == 0)
         SimpleBorderCore.CalcEdge(ref r, borderCoreType, borderCoreFlag, true);
     }
 
-    void IAdornment.GetInternalOffset(IAdornment adornment, DockArea ar, out int widthS, out int heightS)
+    void IAdornment.GetInternalOffset(IAdornment adornment, DockArea dock, out int width, out int height)
     {
       // The returned flags are unused; the offset depends only on the border type and dock side.
-      this.CalcEdgeFlags(AdornmentItem.Margins, ar);
+      this.CalcEdgeFlags(AdornmentItem.Margins, dock);
       BorderCoreType borderCoreType = this.GetCoreBorderType();
       // One pixel for each of the Outer and Inner layers present: Raised gives 2, Color or Dark
       // gives 1. The horizontal height is one less, so a Raised border gives 2 and 1.
-      widthS = 0;
+      width = 0;
       if ((borderCoreType & BorderCoreType.Outer) != 0)
-        ++widthS;
+        ++width;
       if ((borderCoreType & BorderCoreType.Inner) != 0)
-        ++widthS;
-      heightS = widthS;
-      if (AdornmentHelpers.IsHorizontal(ar))
-        --heightS;
+        ++width;
+      height = width;
+      if (AdornmentHelpers.IsHorizontal(dock))
+        --height;
     }
 
     void IDisposable.Dispose()
@@ -321,11 +321,11 @@ namespace DravoTec.WinForms.Adornments
     /// Non-frame items and unknown dock areas get all four sides. A docked frame edges only the two
     /// sides across its dock axis.
     /// </summary>
-    private BorderCoreFlag CalcEdgeFlags(AdornmentItem item, DockArea ar)
+    private BorderCoreFlag CalcEdgeFlags(AdornmentItem item, DockArea dock)
     {
       if (item != AdornmentItem.Margins)
         return BorderCoreFlag.Top | BorderCoreFlag.Left | BorderCoreFlag.Right | BorderCoreFlag.Bottom | BorderCoreFlag.Adjust;
-      switch (ar)
+      switch (dock)
       {
         case DockArea.Left:
           return BorderCoreFlag.Left | BorderCoreFlag.Right | BorderCoreFlag.Adjust;
