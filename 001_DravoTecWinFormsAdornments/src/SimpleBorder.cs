@@ -5,7 +5,6 @@ using System.Drawing;
 using System.ComponentModel;
 namespace DravoTec.WinForms.Adornments
 {
-  // DravoTec.WinForms.Adornments.SimpleBorder
   [TypeConverter(typeof(SimpleBorderTypeConverter))]
   public sealed class SimpleBorder : MarshalByRefObject, IAdornment, IPersistable, IBorderAdornment
   {
@@ -31,7 +30,6 @@ namespace DravoTec.WinForms.Adornments
     {
     }
 
-    // DravoTec.WinForms.Internal.IPersistable.Serialize
     void IPersistable.Serialize(bool load, IPersistBase pb)
     {
       // Type uses the returned value instead of a ref; Color has no default, so it is always
@@ -59,7 +57,7 @@ namespace DravoTec.WinForms.Adornments
     {
       get
       {
-        return base.GetType().Assembly.GetName().Name;
+        return GetType().Assembly.GetName().Name;
       }
       set
       {
@@ -85,7 +83,7 @@ namespace DravoTec.WinForms.Adornments
       {
         // An empty colour falls back to the host's base element colour once hosted. Without a host
         // Color.Empty is returned, and Draw then uses the external colour.
-        return ((FHost == null || !FColor.IsEmpty))?(FColor):(((IAmbientDisplay) FHost.FrameAmbient).GetElementColor(ElementColor.Base));
+        return FHost == null || !FColor.IsEmpty ? FColor : ((IAmbientDisplay) FHost.FrameAmbient).GetElementColor(ElementColor.Base);
       }
       set
       {
@@ -146,7 +144,7 @@ namespace DravoTec.WinForms.Adornments
       PaintInfo pi = new PaintInfo();
       pi.adornment = this;
       pi.gx = gx;
-      ((IAdornment) this).Draw(AdornmentItem.Default, (IGraphicsEx) gx, ref r, ref ai, ref pi);
+      ((IAdornment) this).Draw(AdornmentItem.Default, gx, ref r, ref ai, ref pi);
       // The Graphics reference is cleared from the wrapper so the caller keeps sole ownership of
       // g.
       gx.Graphics = null;
@@ -211,7 +209,7 @@ namespace DravoTec.WinForms.Adornments
             {
               int before;
               int after;
-              ai.adornmentOutside.GetInternalOffset((IAdornment) this, dock, out before, out after);
+              ai.adornmentOutside.GetInternalOffset(this, dock, out before, out after);
               if (AdornmentHelpers.IsVertical(dock))
               {
                 strip.Y -= before;
