@@ -60,7 +60,7 @@ namespace DravoTec.WinForms.Adornments
 
 		// --- IPersistable ---
 
-		void IPersistable.Serialize(bool save, IPersistBase p)
+		void IPersistable.Serialize(bool load, IPersistBase p)
 		{
 			// due to some inconsistency in the design of persistence, we must define these default values
 			// explicitly.
@@ -353,7 +353,6 @@ namespace DravoTec.WinForms.Adornments
 					if (host != null && host.FrameAmbient != null)
 						return ((IAmbientDisplay)host.FrameAmbient).GetElementColor(ElementColor.Axis);
 				}
-				else return c;
 				return c;
 			}
 		}
@@ -379,7 +378,6 @@ namespace DravoTec.WinForms.Adornments
 					if (host != null && host.FrameAmbient != null)
 						return ((IAmbientDisplay)host.FrameAmbient).GetElementColor(ElementColor.Background);
 				}
-				else return c;
 				return c;
 			}
 		}
@@ -494,19 +492,19 @@ namespace DravoTec.WinForms.Adornments
 		[EditorBrowsable(EditorBrowsableState.Never)]
 		public bool ShouldSerializeColorTo()
 		{
-			int iLast = colors.Count;
+			int count = colors.Count;
 			// With one color or none there is no separate last color, so only index 0 counts and
 			// it belongs to ColorFrom.
-			if (iLast <= 1) return false;
-			return !colors[iLast - 1].IsEmpty;
+			if (count <= 1) return false;
+			return !colors[count - 1].IsEmpty;
 		}
 
 		/// <summary>Resets the ColorTo property.</summary>
 		[EditorBrowsable(EditorBrowsableState.Never)]
 		public void ResetColorTo()
 		{
-			int iLast = colors.Count;
-			if (iLast > 1) colors[iLast - 1] = Color.Empty;
+			int count = colors.Count;
+			if (count > 1) colors[count - 1] = Color.Empty;
 		}
 
 		/// <summary>Determines whether the AssemblyName property should be serialized by a visual designer at design-time.</summary>
