@@ -123,7 +123,7 @@ namespace DravoTec.WinForms.Adornments
 					// cleared afterwards.
 					Region region = new Region(r);
 					gx.Clip = region;
-					gx.DrawImage(image, (RectangleF) rClip);
+					gx.DrawImage(image, rClip);
 					region.Dispose();
 					gx.Clip = null;
 					return AdornmentFlags.Custom;
@@ -219,14 +219,14 @@ namespace DravoTec.WinForms.Adornments
 			return AdornmentFlags.Custom;
 		}
 
-		void IAdornment.RecalcLayout(AdornmentItem item, ref Rectangle r, ref Rectangle obstacles, int mins)
+		void IAdornment.RecalcLayout(AdornmentItem item, ref Rectangle r, ref Rectangle obstacles, int nParam)
 		{
 			// The obstacles rectangle is kept as the area that Stretch and Center modes fit the
 			// image into.
 			this.rArea = obstacles;
 		}
 
-		void IAdornment.GetInternalOffset(IAdornment adornment, DockArea corner, out int nX, out int nY)
+		void IAdornment.GetInternalOffset(IAdornment adornment, DockArea dock, out int nX, out int nY)
 		{
 			nX = nY = 0;
 		}
