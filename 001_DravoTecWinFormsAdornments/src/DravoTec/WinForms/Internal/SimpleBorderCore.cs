@@ -67,7 +67,7 @@ namespace DravoTec.WinForms.Internal {
 
 			// A null gx still lets the rectangle be shrunk, so the area inside the border can be
 			// measured without drawing.
-			if ((object)gx != null)
+			if (gx != null)
 				DrawBorderLines(gx, rect, topLeft, bottomRight, flags, edge);
 			CalcEdge(ref rect, BorderCoreType.Outer, flags, false);
 		}
@@ -88,7 +88,7 @@ namespace DravoTec.WinForms.Internal {
 					bottomRight = light1;
 			}
 
-			if ((object)gx != null)
+			if (gx != null)
 				DrawBorderLines(gx, rect, topLeft, bottomRight, flags, edge);
 			CalcEdge(ref rect, BorderCoreType.Inner, flags, false);
 		}
