@@ -18,8 +18,6 @@ namespace DravoTec.WinForms.Adornments {
 		internal const string MaskImageFile = "mask01.bmp";
 		internal const string MaskExtImageFile = "maskExt01.bmp";
 
-		// paint flag: edges are rendered into a temporary bitmap first
-		private const int BufferedPaint = 256;
 		// painter flags that make the border color follow the background element
 		private const PainterFlags BackgroundColorFlags = (PainterFlags)3072;
 
@@ -48,19 +46,19 @@ namespace DravoTec.WinForms.Adornments {
 			// Several enum values reuse the resource folder of a base style. The painter lookup in
 			// SetBorder uses imageBorderType, so these entries load the Arch, Solid or Rounded
 			// images under their own resource name.
-			borderList[ 3].imageBorderType	= ImageBorderType.Arch;
-			borderList[ 4].imageBorderType	= ImageBorderType.Arch;
-			borderList[ 5].imageBorderType	= ImageBorderType.Arch;
-			borderList[ 7].imageBorderType	= ImageBorderType.Solid;
-			borderList[ 8].imageBorderType	= ImageBorderType.Solid;
-			borderList[ 9].imageBorderType	= ImageBorderType.Solid;
-			borderList[10].imageBorderType	= ImageBorderType.Solid;
-			borderList[11].imageBorderType	= ImageBorderType.Solid;
-			borderList[12].imageBorderType	= ImageBorderType.Solid;
-			borderList[13].imageBorderType	= ImageBorderType.Solid;
-			borderList[17].imageBorderType	= ImageBorderType.Rounded;
-			borderList[18].imageBorderType	= ImageBorderType.Rounded;
-			borderList[19].imageBorderType	= ImageBorderType.Rounded;
+			borderList[(int)ImageBorderType.ArchShadow].imageBorderType = ImageBorderType.Arch;
+			borderList[(int)ImageBorderType.ArchLine].imageBorderType = ImageBorderType.Arch;
+			borderList[(int)ImageBorderType.ArchDouble].imageBorderType = ImageBorderType.Arch;
+			borderList[(int)ImageBorderType.SolidShadow].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearHorizontal].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearVertical].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearDiagonalDown].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.LinearDiagonalUp].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.SolidLine].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.SolidDouble].imageBorderType = ImageBorderType.Solid;
+			borderList[(int)ImageBorderType.RoundedShadowLine].imageBorderType = ImageBorderType.Rounded;
+			borderList[(int)ImageBorderType.RoundedLine].imageBorderType = ImageBorderType.Rounded;
+			borderList[(int)ImageBorderType.RoundedDouble].imageBorderType = ImageBorderType.Rounded;
 		}
 
 		/// <summary>
@@ -77,12 +75,12 @@ namespace DravoTec.WinForms.Adornments {
 			return "Image Skin";
 		}
 
-		void IPersistable.Serialize(bool read, IPersistBase pythia) {
+		void IPersistable.Serialize(bool read, IPersistBase pb) {
 			// When reading, the type and color are restored first and then SetBorder rebuilds the
 			// layout. SetBorder keeps the color that was just read because it saves FallbackColor
 			// before rebuilding.
-			borderType = (ImageBorderType)pythia.Serialize("Type", borderType, ImageBorderType.RoundedShadow);
-			pythia.Serialize("Color", ref imageBorder.FallbackColor);
+			borderType = (ImageBorderType)pb.Serialize("Type", borderType, ImageBorderType.RoundedShadow);
+			pb.Serialize("Color", ref imageBorder.FallbackColor);
 
 			if(read) {
 				this.SetBorder(borderType, true);
@@ -128,9 +126,9 @@ namespace DravoTec.WinForms.Adornments {
 			// Only .resources files are accepted. Any other extension leaves the painter null and
 			// ends in the exception below.
 			if (extension == ".resources") {
-				ImageFileReader resAssy	= new ImageFileReader(null, fileName);
-				painter = new StockBorderAdornment(resAssy, null, resAssy, BorderImageFile, Path.GetFileNameWithoutExtension(fileName) + ".txt", null);
-				resAssy.Dispose();
+				ImageFileReader reader	= new ImageFileReader(null, fileName);
+				painter = new StockBorderAdornment(reader, null, reader, BorderImageFile, Path.GetFileNameWithoutExtension(fileName) + ".txt", null);
+				reader.Dispose();
 			}
 
 			if (painter != null) {
@@ -229,7 +227,7 @@ namespace DravoTec.WinForms.Adornments {
 			// Buffered mode paints the edge into a temporary bitmap whose origin is (0,0) and
 			// whose height is the tallest of the three parts. The baseline becomes that height and
 			// the top floor becomes zero, so bottom parts are aligned inside the bitmap.
-			if (((int)pi.paintBar & BufferedPaint) != 0) {
+			if ((pi.paintBar & PaintBar.BufferedPaint) != 0) {
 				height = Math.Max(Math.Max(szLeft.Height, szMiddle.Height), szRight.Height);
 				bmp = new Bitmap(rcExterior.Width, height);
 				prevGraphics = pi.gx;
@@ -294,7 +292,7 @@ namespace DravoTec.WinForms.Adornments {
 			// A side with no height draws nothing, but its part height is still returned so the
 			// caller's offsets stay consistent.
 			if (rc.Height > 0) {
-				int offset = (part == CornerPlacement.Start) ? source.ClientBounds.Left : source.ClientBounds.Width;
+				int offset = (part == CornerPlacement.MiddleLeft) ? source.ClientBounds.Left : source.ClientBounds.Width;
 
 				// Right-side parts are placed to the left of the given X, which is the exterior's
 				// right edge.
@@ -306,7 +304,7 @@ namespace DravoTec.WinForms.Adornments {
 				IGraphicsEx prevGraphics = null;
 				Point loc = rc.Location;
 
-				if (((int)pi.paintBar & BufferedPaint) != 0) {
+				if ((pi.paintBar & PaintBar.BufferedPaint) != 0) {
 					bmp = new Bitmap(size.Width, rc.Height);
 					prevGraphics = pi.gx;
 					Graphics gx = Graphics.FromImage(bmp);
@@ -666,14 +664,14 @@ namespace DravoTec.WinForms.Adornments {
 			r.Baseline		= rc.Top;
 			r.BackColor		= ai.clrBack;
 			r.ExternalColor	= ai.clrExternal;
-			r.TopLeft		= CornerPlacement.MiddleLeft2;
+			r.TopLeft		= CornerPlacement.TopLeft;
 			r.TopEdge		= CornerPlacement.TopMiddle;
-			r.TopRight		= CornerPlacement.MiddleRight2;
-			r.BottomLeft	= CornerPlacement.TopCenter2;
+			r.TopRight		= CornerPlacement.TopRight;
+			r.BottomLeft	= CornerPlacement.BottomLeft;
 			r.BottomEdge	= CornerPlacement.BottomMiddle;
-			r.BottomRight	= CornerPlacement.BottomCenter2;
-			r.LeftEdge		= CornerPlacement.Start;
-			r.RightEdge		= CornerPlacement.End;
+			r.BottomRight	= CornerPlacement.BottomRight;
+			r.LeftEdge		= CornerPlacement.MiddleLeft;
+			r.RightEdge		= CornerPlacement.MiddleRight;
 			this.PaintEdges(ref pi, ref rc, ref r);
 
 			if (renderLayers && (ai.host != null) && (this.source.Layers != null)) {
@@ -944,11 +942,11 @@ namespace DravoTec.WinForms.Adornments {
 		}
 
 		private void RecalcInternalRect(ref Rectangle rc) {
-			IAdornment	pf	= this.imageBorder.Adornment;
+			IAdornment	adornment	= this.imageBorder.Adornment;
 
-			if (pf != null) {
+			if (adornment != null) {
 				Rectangle	rect		= rc;
-				pf.RecalcLayout(AdornmentItem.Default, ref rc, ref rect, 0);
+				adornment.RecalcLayout(AdornmentItem.Default, ref rc, ref rect, 0);
 				return;
 			}
 
