@@ -247,7 +247,7 @@ Friend Module modShotFile
             ReturnBytes = {}
             Return ReturnBytes
         End If
-        If iMagicNumber <> 89827023 Then
+        If iMagicNumber <> cstBinaryFileMagicNumberNRT Then
             strErrorMessage = "Magic number did not match!" & vbNewLine & vbNewLine & Err.Description
             ReturnBytes = {}
             Return ReturnBytes
@@ -326,7 +326,7 @@ Friend Module modShotFile
             strErrorMessage = "File data failed CRC validation!" & vbNewLine & vbNewLine & Err.Description
             Return False
         End If
-        If iMagicNumber <> 89827023 Then
+        If iMagicNumber <> cstBinaryFileMagicNumberNRT Then
             strErrorMessage = "Magic number did not match!" & vbNewLine & vbNewLine & Err.Description
             Return False
         End If
