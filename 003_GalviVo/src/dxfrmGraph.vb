@@ -308,7 +308,7 @@ Public Class dxfrmGraph
         Dim ymin As Double = m_chart.AxisY.Min
         Dim ymax As Double = m_chart.AxisY.Max
 
-        m_chart.Paint(ev.Graphics, New Rectangle(ev.MarginBounds.Left, ev.MarginBounds.Top, ev.MarginBounds.Width, ev.MarginBounds.Height), CType(0, DravoTec.WinForms.PaintStyles))
+        m_chart.Paint(ev.Graphics, New Rectangle(ev.MarginBounds.Left, ev.MarginBounds.Top, ev.MarginBounds.Width, ev.MarginBounds.Height), DravoTec.WinForms.PaintStyles.Control)
     End Sub
 
     Private Sub sbtnPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtnPrintPreview.Click
@@ -343,7 +343,7 @@ Public Class dxfrmGraph
         m_chart.Import(DravoTec.WinForms.FileFormat.Binary, ms)
 
         ' Format the report chart:
-        m_chart.Border = New DravoTec.WinForms.Adornments.ImageBorder(CType(10, DravoTec.WinForms.Adornments.ImageBorderType), Color.Transparent)
+        m_chart.Border = New DravoTec.WinForms.Adornments.ImageBorder(DravoTec.WinForms.Adornments.ImageBorderType.LinearDiagonalDown, Color.Transparent)
         m_chart.PlotAreaMargin.Top = 2
         m_chart.PlotAreaMargin.Bottom = 8
         m_chart.PlotAreaMargin.Left = 23

@@ -604,7 +604,7 @@ Partial Public Class dxfrmRollingCount
         memStream.Position = 0
         m_chart = New Chart
         m_chart.Import(FileFormat.Binary, memStream)
-        m_chart.Border = New ImageBorder(CType(10, ImageBorderType), Color.Transparent)
+        m_chart.Border = New ImageBorder(ImageBorderType.LinearDiagonalDown, Color.Transparent)
 
         ' Printed sections alternate between two colours by index rather than by spacing ID.
         For i As Integer = 0 To CType(m_chart.AxisX, DravoTec.WinForms.Axis).Sections.Count - 1
