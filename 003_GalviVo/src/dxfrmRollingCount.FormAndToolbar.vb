@@ -122,7 +122,7 @@ Partial Public Class dxfrmRollingCount
         'First, look/change the time markers
         With cfxStripChart
             Dim cg As CustomGridLine
-            For Each cg In CType(.AxisX, DravoTec.WinForms.Axis).CustomGridLines
+            For Each cg In .AxisX.CustomGridLines
                 ' Gridlines are found by their text, so renaming a marker label on the chart stops
                 ' it from moving. Markers "0" to "10" are hidden while StartTen equals EndTen,
                 ' which is the case until a spacing row has been focused.
@@ -530,7 +530,7 @@ Partial Public Class dxfrmRollingCount
             Dim ViewMin As Double
 
             'Get the current scrollbar position and params
-            CType(cfxStripChart.AxisX, Axis).GetScrollView(Minimum, Maximum)
+            cfxStripChart.AxisX.GetScrollView(Minimum, Maximum)
             ViewMax = EndTenSeconds
             ' The new view is always 1.5 s wide. It starts half of the current view width before
             ' the spacing end and is clamped at 0. For example, a 0 to 1.5 s view with the end at
@@ -545,22 +545,22 @@ Partial Public Class dxfrmRollingCount
                 ViewMax = ViewMin + 1.5
             End If
 
-            CType(cfxStripChart.AxisX, Axis).SetScrollView(ViewMin, ViewMax)
+            cfxStripChart.AxisX.SetScrollView(ViewMin, ViewMax)
 
             Dim iSpacingID As Integer
             With GridViewSpacings
                 iSpacingID = CType(CurrentRow.Item("UNIQUE ID"), Integer)
-                For i As Integer = 0 To CType(cfxStripChart.AxisX, DravoTec.WinForms.Axis).Sections.Count - 1
+                For i As Integer = 0 To cfxStripChart.AxisX.Sections.Count - 1
                     If iSpacingID >= 1 And TotalSpacings > 0 Then
                         ' Sections are matched to the row by the number in their text. Val gives 0
                         ' for non-numeric text, so such sections never match an ID of 1 or more.
-                        If iSpacingID = Val(CType(cfxStripChart.AxisX, DravoTec.WinForms.Axis).Sections(i).Text) Then
-                            CType(cfxStripChart.AxisX, DravoTec.WinForms.Axis).Sections(i).BackColor = My.Settings.RollingCount_ActiveHighlight
+                        If iSpacingID = Val(cfxStripChart.AxisX.Sections(i).Text) Then
+                            cfxStripChart.AxisX.Sections(i).BackColor = My.Settings.RollingCount_ActiveHighlight
                         Else
-                            CType(cfxStripChart.AxisX, DravoTec.WinForms.Axis).Sections(i).BackColor = My.Settings.RollingCount_InactiveHighlight
+                            cfxStripChart.AxisX.Sections(i).BackColor = My.Settings.RollingCount_InactiveHighlight
                         End If
                     Else
-                        CType(cfxStripChart.AxisX, DravoTec.WinForms.Axis).Sections(i).BackColor = My.Settings.RollingCount_InactiveHighlight
+                        cfxStripChart.AxisX.Sections(i).BackColor = My.Settings.RollingCount_InactiveHighlight
                     End If
                 Next
             End With
@@ -607,19 +607,19 @@ Partial Public Class dxfrmRollingCount
         m_chart.Border = New ImageBorder(ImageBorderType.LinearDiagonalDown, Color.Transparent)
 
         ' Printed sections alternate between two colours by index rather than by spacing ID.
-        For i As Integer = 0 To CType(m_chart.AxisX, DravoTec.WinForms.Axis).Sections.Count - 1
+        For i As Integer = 0 To m_chart.AxisX.Sections.Count - 1
             If i Mod 2 = 1 Then
-                CType(m_chart.AxisX, DravoTec.WinForms.Axis).Sections(i).BackColor = My.Settings.RollingCount_Printing_OddHighlight
+                m_chart.AxisX.Sections(i).BackColor = My.Settings.RollingCount_Printing_OddHighlight
             Else
-                CType(m_chart.AxisX, DravoTec.WinForms.Axis).Sections(i).BackColor = My.Settings.RollingCount_Printing_EvenHighlight
+                m_chart.AxisX.Sections(i).BackColor = My.Settings.RollingCount_Printing_EvenHighlight
             End If
         Next
 
-        CType(m_chart.Series(0), PointAttributes).Line.Width = 1
-        CType(m_chart.Series(1), PointAttributes).Line.Width = 1
-        CType(m_chart.Series(2), PointAttributes).Line.Width = 1
+        m_chart.Series(0).Line.Width = 1
+        m_chart.Series(1).Line.Width = 1
+        m_chart.Series(2).Line.Width = 1
         m_chart.Titles.Clear()
-        CType(m_chart.AxisX, DravoTec.WinForms.Axis).Title = New DravoTec.WinForms.Title()
+        m_chart.AxisX.Title = New DravoTec.WinForms.Title()
 
         m_chart.PlotAreaMargin.Top = 2
         m_chart.PlotAreaMargin.Bottom = 8
@@ -631,23 +631,23 @@ Partial Public Class dxfrmRollingCount
         m_chart.Refresh()
 
         'Set the default view area for the strip chart
-        CType(m_chart.AxisX, DravoTec.WinForms.Axis).SetScrollView(0, m_SecondsPerStrip + m_StripOverlap)
-        CType(m_chart.AxisX, DravoTec.WinForms.Axis).Step = 0.1
-        CType(m_chart.AxisY, DravoTec.WinForms.Axis).SetScrollView(0, 0)
-        CType(m_chart.AxisY, DravoTec.WinForms.Axis).Visible = False
+        m_chart.AxisX.SetScrollView(0, m_SecondsPerStrip + m_StripOverlap)
+        m_chart.AxisX.Step = 0.1
+        m_chart.AxisY.SetScrollView(0, 0)
+        m_chart.AxisY.Visible = False
         m_chart.Border.Color = Color.Transparent
 
         'Commence printing
         m_Document = New PrintDocument
-        CType(m_chart.AxisX, DravoTec.WinForms.Axis).Min = 0
+        m_chart.AxisX.Min = 0
         If SignalTrace.FluidKick > SignalTrace.DataStart Then
             ' The axis end is rounded up to a whole number of strips, with one extra strip and the
             ' overlap added, and it never goes past 33. For example, a fluid kick at 9.2 s with
             ' 1.5 s strips gives ceiling(10.7 / 1.5) = 8 strips, so 12 + 0.1 = 12.1 s.
             Dim TimeValue As Double = Ceiling((SignalTrace.FluidKick / ShotSampleRate + m_SecondsPerStrip) / m_SecondsPerStrip) * m_SecondsPerStrip + m_StripOverlap
-            CType(m_chart.AxisX, DravoTec.WinForms.Axis).Max = Min(33, TimeValue)
+            m_chart.AxisX.Max = Min(33, TimeValue)
         Else
-            CType(m_chart.AxisX, DravoTec.WinForms.Axis).Max = 33
+            m_chart.AxisX.Max = 33
         End If
         m_Document.DocumentName = "Strip Chart"
         AddHandler m_Document.PrintPage, AddressOf PrintPage

@@ -220,10 +220,10 @@ Partial Public Class dxfrmRollingCount
         ' to 1.5 s. Example: a ten from 0.2 to 0.6 s in a 2 s view gives 0 to 1.5 s.
         If (MidTen - (MaxX - MinX) / 2) < 0 Then
             NewMinX = 0
-            NewMaxX = NewMinX + CDbl(1.5)
+            NewMaxX = NewMinX + 1.5
         Else
             NewMinX = MidTen - (MaxX - MinX) / 2
-            NewMaxX = NewMinX + CDbl(1.5)
+            NewMaxX = NewMinX + 1.5
         End If
         cfxStripChart.AxisX.SetScrollView(NewMinX, NewMaxX)
     End Sub
@@ -335,7 +335,7 @@ Partial Public Class dxfrmRollingCount
         AxisSection = New DravoTec.WinForms.AxisSection()
         AxisSection.From = (CSng(drSpacings("START TEN COLLAR SPACING")) / ShotSampleRate)
         AxisSection.To = (CSng(drSpacings("END TEN COLLAR SPACING")) / ShotSampleRate)
-        AxisSection.Text = CStr(SpacingsArray(intNewRecordIndex).UniqueID.ToString)
+        AxisSection.Text = SpacingsArray(intNewRecordIndex).UniqueID.ToString
         cfxStripChart.AxisX.Sections.Add(AxisSection)
 
         '''ADD SELECT LINE IN GRID
@@ -404,7 +404,7 @@ Partial Public Class dxfrmRollingCount
             ' Count = span / mean gap between consecutive interior peaks. Example: DataStart 0,
             ' FluidKick 1000 and peaks at 100, 200, 300 give gaps of 100 and a count of 10. Fewer
             ' than two interior peaks give 0.
-            dblPeakBasedCount = (SignalTrace.FluidKick - SignalTrace.DataStart) / CDbl(lngPeaks)
+            dblPeakBasedCount = (SignalTrace.FluidKick - SignalTrace.DataStart) / lngPeaks
         Else
             dblPeakBasedCount = 0
         End If
