@@ -766,12 +766,12 @@ Public Class dxfrmViewShot
             Select Case dlgKickOptions.rgDetectionMethod.EditValue.ToString
                 Case "SKFILTER"
                     SignalTrace.FluidKick = DetermineFluidKickViaSKFilter(SignalTrace.StartKickFilteredData,
-                                                                          CType(SignalTrace.DataStart, Integer),
+                                                                          SignalTrace.DataStart,
                                                                           ShotSampleRate,
                                                                           Convert.ToDouble(dlgKickOptions.seditIgnoreAfterStartSK.EditValue),
                                                                           Convert.ToDouble(dlgKickOptions.seditBoundaryAfterStartSK.EditValue),
                                                                           Convert.ToDouble(dlgKickOptions.seditPercentOfMaxSK.EditValue),
-                                                                          CType(dlgKickOptions.chkeditWorkBackwardsSK.Checked, Boolean),
+                                                                          dlgKickOptions.chkeditWorkBackwardsSK.Checked,
                                                                           CStr(dlgKickOptions.rgZeroCrossingTypeSK.EditValue),
                                                                           SignalTrace.DataPoints,
                                                                           SignalTrace.AutoAveragedData,
@@ -779,12 +779,12 @@ Public Class dxfrmViewShot
 
 
                 Case "AUTOGAINED"
-                    SignalTrace.FluidKick = DetermineFluidKickViaAutogainedData(CType(SignalTrace.DataStart, Integer),
+                    SignalTrace.FluidKick = DetermineFluidKickViaAutogainedData(SignalTrace.DataStart,
                                                                           ShotSampleRate,
                                                                           Convert.ToDouble(dlgKickOptions.seditIgnoreAfterStartAG.EditValue),
                                                                           Convert.ToDouble(dlgKickOptions.seditBoundaryAfterStartAG.EditValue),
                                                                           Convert.ToDouble(dlgKickOptions.seditPercentofMaxAG.EditValue),
-                                                                          CType(dlgKickOptions.chkditWorkBackwardsAG.Checked, Boolean),
+                                                                          dlgKickOptions.chkditWorkBackwardsAG.Checked,
                                                                           CStr(dlgKickOptions.rgZeroCrossingTypeAG.EditValue),
                                                                           SignalTrace.DataPoints,
                                                                           SignalTrace.AutoAveragedData,
@@ -975,7 +975,7 @@ Public Class dxfrmViewShot
             ' kick, plus the overlap. For example, a kick at 10 s with 1.5 s strips and 0.1 s
             ' overlap gives ceiling(11.5 / 1.5) = 8 strips, so 12.0 s plus 0.1 s = 12.1 s. The
             ' result is capped at 33 s.
-            Dim dblExtraPage As Double = Math.Ceiling(CType((SignalTrace.FluidKick / ShotSampleRate) + m_SecondsPerStrip, Double) / m_SecondsPerStrip) * m_SecondsPerStrip + m_StripOverlap
+            Dim dblExtraPage As Double = Math.Ceiling(((SignalTrace.FluidKick / ShotSampleRate) + m_SecondsPerStrip) / m_SecondsPerStrip) * m_SecondsPerStrip + m_StripOverlap
 
             m_chart.AxisX.Max = Math.Min(33, dblExtraPage)
         Else
