@@ -51,7 +51,7 @@ Module modRollingCalliperCount
                 .Data.Y(2, i) = SignalTrace.PeaksOnlyData(i)
             Next i
             SetTitles(thisChart, {strUWI, String.Format("{0:yyyy-MMM-dd  HH:mm:ss}", ShotDateTime), strNotes})
-            .AxisY.Min = -1 * (CDbl(2 ^ 15 - 1))
+            .AxisY.Min = -1 * (2 ^ 15 - 1)
             .AxisY.Max = CInt(2 ^ 15 - 1)
         End With
         Return True

@@ -446,7 +446,7 @@ Module modViewSignals
         Dim shAverage As Double
         Dim shCounter As Int16
         ' The coefficients are integers; each sum is divided by 2^15 = 32768 and then rounded.
-        Dim BitScale As Double = CDbl(2 ^ 15)
+        Dim BitScale As Double = 2 ^ 15
         Dim filterLength As UInt16
 
         ' The ID chooses the window length here and the coefficient table in the inner Select
@@ -551,7 +551,7 @@ Module modViewSignals
 
                 End Select
             Next shCounter
-            BandPassFilteredData(sbSampler) = CDbl(System.Math.Round(shAverage / BitScale))
+            BandPassFilteredData(sbSampler) = System.Math.Round(shAverage / BitScale)
         Next sbSampler
 
         'CALCULATE POINT VALUES STARTING AT LSERPOINT TO lhSamplerLast
@@ -622,7 +622,7 @@ ApplyBandPassFilterError:
         ' Padded copy: 100 zeros, then the 16449 samples at 100 to 16548, then 100 zeros. Its
         ' 16849 elements cover the widest read at index 16648.
         Dim SKsignal(0 To cstFilterLength + cstMaximumSignalPoints) As Double
-        Dim BitScale As Double = CDbl(2 ^ 15)
+        Dim BitScale As Double = 2 ^ 15
         Dim shSampler As Int16
         Dim shSamplerHalfWay As UInt16   'was short but since we are keeping 1/2ing the length, and the length we are using can be 500, 1/2 of 500 equals more than 256, so switch from short to int.  However we are using to count 
         'array values, can have no sign, so the highest position would be in the last 256 keeping unit 32767.
@@ -707,7 +707,7 @@ SKFilterError:
             -1, 1, 3, 5, 6, 7, 8, 8, 8, 8
         }
         Dim SKsignal(0 To cstFilterLength + cstMaximumSignalPoints) As Double
-        Dim BitScale As Double = CDbl(2 ^ 15)
+        Dim BitScale As Double = 2 ^ 15
         Dim shSampler As Int16
         Dim shSamplerHalfWay As UInt16   'was short but since we are keeping 1/2ing the length, and the length we are using can be 500, 1/2 of 500 equals more than 256, so switch from short to int.  However we are using to count 
         'array values, can have no sign, so the highest position would be in the last 256 keeping unit 32767.
@@ -1095,7 +1095,7 @@ PlotFullChartError:
 
             ' The fixed ±32767 range matches the scale ReScaleValues gives every trace and the
             ' height of the peak markers.
-            .AxisY.Min = -1 * (CDbl(2 ^ 15 - 1)) 'excludes 32768 since we start at 0
+            .AxisY.Min = -1 * (2 ^ 15 - 1) 'excludes 32768 since we start at 0
             .AxisY.Max = CInt(2 ^ 15 - 1)
 
         End With 'thischart
