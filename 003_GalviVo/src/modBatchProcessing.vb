@@ -133,7 +133,7 @@ Module modBatchProcessing
                         ' 100 and 190, that is 1800 / 90 * 10 = 200.0, rounded to 3 places. Unlike
                         ' the return time, this is not gated on the kick being after the start, so
                         ' a kick before the start yields a negative count.
-                        ShotFileInfo.AnalysisInfo.FixedCalliperCount = CDbl(CDbl(ShotFileInfo.AnalysisInfo.FluidKick - ShotFileInfo.AnalysisInfo.DataStart) / CDbl(Math.Abs(ShotFileInfo.AnalysisInfo.EndTenCollarSpacing - ShotFileInfo.AnalysisInfo.StartTenCollarSpacing))) * 10.0
+                        ShotFileInfo.AnalysisInfo.FixedCalliperCount = (CDbl(ShotFileInfo.AnalysisInfo.FluidKick - ShotFileInfo.AnalysisInfo.DataStart) / CDbl(Math.Abs(ShotFileInfo.AnalysisInfo.EndTenCollarSpacing - ShotFileInfo.AnalysisInfo.StartTenCollarSpacing))) * 10.0
                         ShotFileInfo.AnalysisInfo.FixedCalliperCount = Math.Round(ShotFileInfo.AnalysisInfo.FixedCalliperCount, 3)
                     Else
                         ShotFileInfo.AnalysisInfo.FixedCalliperCount = 0.0
@@ -215,7 +215,7 @@ Module modBatchProcessing
         ' DoEvents and Refresh let the modeless progress form paint before the long run on the UI
         ' thread begins.
         Application.DoEvents()
-        f1.Show(CType(f, IWin32Window))
+        f1.Show(f)
         f1.Refresh()
         Application.DoEvents()
         Dim sw As New Stopwatch
@@ -238,7 +238,7 @@ Module modBatchProcessing
                     If CurrentRow.Item("SELECTED") = True Then
                         ' The path is built by plain concatenation, so strCurrentFolderPath must
                         ' already end with a directory separator.
-                        MarkStart_SingleRow(GridView1, CType((strCurrentFolderPath & CurrentRow.Item("FILE NAME")), String), x1,
+                        MarkStart_SingleRow(GridView1, strCurrentFolderPath & CurrentRow.Item("FILE NAME"), x1,
                                             strDetectionMethod, LoudestNoiseWindowSeconds, FixedLocationSeconds)
                         CurrentPass += 1US
                         f1.lcProgressMessage.Text = String.Format("Processing [STARTS]: {0}... {1:###,##0} of {2:###,##0}", CurrentRow.Item("DATE - TIME"), CurrentPass, RowCount)
@@ -296,7 +296,7 @@ Module modBatchProcessing
         f1.pbcShowProgress.Properties.Maximum = CInt(RowCount)
         f1.pbcShowProgress.Position = 0
         Application.DoEvents()
-        f1.Show(CType(f, IWin32Window))
+        f1.Show(f)
         f1.Refresh()
         Application.DoEvents()
 
@@ -315,7 +315,7 @@ Module modBatchProcessing
             If GridView1.IsDataRow(x1) Then
                 Dim CurrentRow As DataRow = GridView1.GetDataRow(x1)
                 If CurrentRow.Item("SELECTED") = True Then
-                    DetectFluidKickSK_SingleRow(GridView1, CType((strCurrentFolderPath & CurrentRow.Item("FILE NAME")), String), x1,
+                    DetectFluidKickSK_SingleRow(GridView1, strCurrentFolderPath & CurrentRow.Item("FILE NAME"), x1,
                                                 IgnoreSecondsAfterStartSK, BoundarySecondsAfterStartSK, PercentOfMaxSK, boolWorkBackwardsSK, strZeroCrossingTypeSK)
                     CurrentPass += 1US
                     f1.lcProgressMessage.Text = String.Format("Processing [FLUID KICKS]: {0}... {1:###,##0} of {2:###,##0}", CurrentRow.Item("DATE - TIME"), CurrentPass, RowCount)
@@ -396,7 +396,7 @@ Module modBatchProcessing
                     End If
 
                     If ShotFileInfo.AnalysisInfo.StartTenCollarSpacing <> ShotFileInfo.AnalysisInfo.EndTenCollarSpacing Then
-                        ShotFileInfo.AnalysisInfo.FixedCalliperCount = CDbl(CDbl(ShotFileInfo.AnalysisInfo.FluidKick - ShotFileInfo.AnalysisInfo.DataStart) / CDbl(Math.Abs(ShotFileInfo.AnalysisInfo.EndTenCollarSpacing - ShotFileInfo.AnalysisInfo.StartTenCollarSpacing))) * 10.0
+                        ShotFileInfo.AnalysisInfo.FixedCalliperCount = (CDbl(ShotFileInfo.AnalysisInfo.FluidKick - ShotFileInfo.AnalysisInfo.DataStart) / CDbl(Math.Abs(ShotFileInfo.AnalysisInfo.EndTenCollarSpacing - ShotFileInfo.AnalysisInfo.StartTenCollarSpacing))) * 10.0
                         ShotFileInfo.AnalysisInfo.FixedCalliperCount = Math.Round(ShotFileInfo.AnalysisInfo.FixedCalliperCount, 3)
                     Else
                         ShotFileInfo.AnalysisInfo.FixedCalliperCount = 0.0
@@ -461,7 +461,7 @@ Module modBatchProcessing
         f1.pbcShowProgress.Properties.Maximum = CInt(RowCount)
         f1.pbcShowProgress.Position = 0
         Application.DoEvents()
-        f1.Show(CType(f, IWin32Window))
+        f1.Show(f)
         f1.Refresh()
         Application.DoEvents()
 
@@ -480,7 +480,7 @@ Module modBatchProcessing
             If GridView1.IsDataRow(x1) Then
                 Dim CurrentRow As DataRow = GridView1.GetDataRow(x1)
                 If CurrentRow.Item("SELECTED") = True Then
-                    DetectFluidKickAG_SingleRow(GridView1, CType((strCurrentFolderPath & CurrentRow.Item("FILE NAME")), String), x1,
+                    DetectFluidKickAG_SingleRow(GridView1, strCurrentFolderPath & CurrentRow.Item("FILE NAME"), x1,
                                                 IgnoreSecondsAfterStartAG, BoundarySecondsAfterStartAG, PercentOfMaxAG, boolWorkBackwardsAG, strZeroCrossingTypeAG,
                                                 PeakMultipleAG, SignificantPeakPercentAG, LookAheadSecondsAG)
                     CurrentPass += 1US
@@ -553,7 +553,7 @@ Module modBatchProcessing
                     End If
 
                     If ShotFileInfo.AnalysisInfo.StartTenCollarSpacing <> ShotFileInfo.AnalysisInfo.EndTenCollarSpacing Then
-                        ShotFileInfo.AnalysisInfo.FixedCalliperCount = CDbl(CDbl(ShotFileInfo.AnalysisInfo.FluidKick - ShotFileInfo.AnalysisInfo.DataStart) / CDbl(Math.Abs(ShotFileInfo.AnalysisInfo.EndTenCollarSpacing - ShotFileInfo.AnalysisInfo.StartTenCollarSpacing))) * 10.0
+                        ShotFileInfo.AnalysisInfo.FixedCalliperCount = (CDbl(ShotFileInfo.AnalysisInfo.FluidKick - ShotFileInfo.AnalysisInfo.DataStart) / CDbl(Math.Abs(ShotFileInfo.AnalysisInfo.EndTenCollarSpacing - ShotFileInfo.AnalysisInfo.StartTenCollarSpacing))) * 10.0
                         ShotFileInfo.AnalysisInfo.FixedCalliperCount = Math.Round(ShotFileInfo.AnalysisInfo.FixedCalliperCount, 3)
                     Else
                         ShotFileInfo.AnalysisInfo.FixedCalliperCount = 0.0
@@ -617,7 +617,7 @@ Module modBatchProcessing
         f1.pbcShowProgress.Properties.Maximum = CInt(RowCount)
         f1.pbcShowProgress.Position = 0
         Application.DoEvents()
-        f1.Show(CType(f, IWin32Window))
+        f1.Show(f)
         f1.Refresh()
         Application.DoEvents()
 
@@ -633,7 +633,7 @@ Module modBatchProcessing
             If GridView1.IsDataRow(x1) Then
                 Dim CurrentRow As DataRow = GridView1.GetDataRow(x1)
                 If CurrentRow.Item("SELECTED") = True Then
-                    PerformAVelCalc_SingleRow(GridView1, CType((strCurrentFolderPath & CurrentRow.Item("FILE NAME")), String), x1,
+                    PerformAVelCalc_SingleRow(GridView1, strCurrentFolderPath & CurrentRow.Item("FILE NAME"), x1,
                                               AtmosphericPressure, TempGradientImperial, GasSpecificGravity, CriticalTemperature, CriticalPressure, AverageJointLength, WellheadTemperature, ManuallyEnteredPressureOverride)
                     CurrentPass += 1US
                     f1.lcProgressMessage.Text = String.Format("Processing [Acoustic Velocity Counts]: {0}... {1:###,##0} of {2:###,##0}", CurrentRow.Item("DATE - TIME"), CurrentPass, RowCount)
@@ -763,7 +763,7 @@ Module modBatchProcessing
         f1.pbcShowProgress.Properties.Maximum = CInt(RowCount)
         f1.pbcShowProgress.Position = 0
         Application.DoEvents()
-        f1.Show(CType(f, IWin32Window))
+        f1.Show(f)
         f1.Refresh()
         Application.DoEvents()
 
@@ -779,7 +779,7 @@ Module modBatchProcessing
             If GridView1.IsDataRow(x1) Then
                 Dim CurrentRow As DataRow = GridView1.GetDataRow(x1)
                 If CurrentRow.Item("SELECTED") = True Then
-                    ChangeWellNamesAndUWI_SingleRow(GridView1, CType((strCurrentFolderPath & CurrentRow.Item("FILE NAME")), String), x1, strUWI, strWellName)
+                    ChangeWellNamesAndUWI_SingleRow(GridView1, strCurrentFolderPath & CurrentRow.Item("FILE NAME"), x1, strUWI, strWellName)
                     CurrentPass += 1US
                     f1.lcProgressMessage.Text = String.Format("Processing [Well Names and UWI]: {0}... {1:###,##0} of {2:###,##0}", CurrentRow.Item("DATE - TIME"), CurrentPass, RowCount)
                     f1.lcSubMessage.Text = String.Format("Elapsed time: {0:###,##0} second(s)", sw.ElapsedMilliseconds \ 1000)
