@@ -217,69 +217,57 @@ Public Class dxfrmGraph
     ''' changes made while the form is disabled.
     ''' </summary>
     Private Sub ceditViewSeries1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ceditViewSeries1.CheckedChanged
-        Dim obj As DravoTec.WinForms.Chart = Me.cfxGraph
-        If obj.Series.Count >= 1 Then
+        If Me.cfxGraph.Series.Count >= 1 Then
             If Me.Enabled Then
-                obj.Series(0).Visible = Me.ceditViewSeries1.Checked
+                Me.cfxGraph.Series(0).Visible = Me.ceditViewSeries1.Checked
                 RedrawChart()
             End If
         End If
-        obj = Nothing
     End Sub
 
     Private Sub ceditViewSeries2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ceditViewSeries2.CheckedChanged
-        Dim obj As DravoTec.WinForms.Chart = Me.cfxGraph
-        If obj.Series.Count >= 2 Then
+        If Me.cfxGraph.Series.Count >= 2 Then
             If Me.Enabled Then
-                obj.Series(1).Visible = Me.ceditViewSeries2.Checked
+                Me.cfxGraph.Series(1).Visible = Me.ceditViewSeries2.Checked
                 RedrawChart()
             End If
         End If
-        obj = Nothing
     End Sub
 
     Private Sub ceditViewSeries3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ceditViewSeries3.CheckedChanged
-        Dim obj As DravoTec.WinForms.Chart = Me.cfxGraph
-        If obj.Series.Count >= 3 Then
+        If Me.cfxGraph.Series.Count >= 3 Then
             If Me.Enabled Then
-                obj.Series(2).Visible = Me.ceditViewSeries3.Checked
+                Me.cfxGraph.Series(2).Visible = Me.ceditViewSeries3.Checked
                 RedrawChart()
             End If
         End If
-        obj = Nothing
     End Sub
 
     Private Sub ceditViewSeries4_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ceditViewSeries4.CheckedChanged
-        Dim obj As DravoTec.WinForms.Chart = Me.cfxGraph
-        If obj.Series.Count >= 4 Then
+        If Me.cfxGraph.Series.Count >= 4 Then
             If Me.Enabled Then
-                obj.Series(3).Visible = Me.ceditViewSeries4.Checked
+                Me.cfxGraph.Series(3).Visible = Me.ceditViewSeries4.Checked
                 RedrawChart()
             End If
         End If
-        obj = Nothing
     End Sub
 
     Private Sub ceditViewSeries5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ceditViewSeries5.CheckedChanged
-        Dim obj As DravoTec.WinForms.Chart = Me.cfxGraph
-        If obj.Series.Count >= 5 Then
+        If Me.cfxGraph.Series.Count >= 5 Then
             If Me.Enabled Then
-                obj.Series(4).Visible = Me.ceditViewSeries5.Checked
+                Me.cfxGraph.Series(4).Visible = Me.ceditViewSeries5.Checked
                 RedrawChart()
             End If
         End If
-        obj = Nothing
     End Sub
 
     Private Sub ceditViewSeries6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ceditViewSeries6.CheckedChanged
-        Dim obj As DravoTec.WinForms.Chart = Me.cfxGraph
-        If obj.Series.Count >= 6 Then
+        If Me.cfxGraph.Series.Count >= 6 Then
             If Me.Enabled Then
-                obj.Series(5).Visible = Me.ceditViewSeries6.Checked
+                Me.cfxGraph.Series(5).Visible = Me.ceditViewSeries6.Checked
                 RedrawChart()
             End If
         End If
-        obj = Nothing
     End Sub
 
     ' -= PRINTING =-
