@@ -78,7 +78,7 @@ Public Class dxfrmBatchKicks
                     DevExpress.XtraEditors.XtraMessageBox.Show("Unable to show shot signal!", "An error occurred!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
                     ' If the outgoing shot cannot be plotted, the new shot is not loaded either,
                     ' and the main charts keep the old one.
-                    GoTo L0
+                    Exit Function
                 End If
             End With
         End If
@@ -202,9 +202,6 @@ Public Class dxfrmBatchKicks
                 DevExpress.XtraEditors.XtraMessageBox.Show(strError, "Mark Fluid Kicks - Unable to Display!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
             End If
         End If
-
-        Exit Function
-L0:
     End Function
 
     Private Sub DisplayShotSignalBK(ByVal DataSamples() As Integer, ByVal pf As GalviVo.dxfrmProgress, ByVal ShotHeader As modAcousticShot.ShotHeader_Type)
@@ -605,7 +602,7 @@ L0:
     ''' chart half filled.
     ''' </summary>
     Private Function PlotFullChartBK(ByVal thisChart As Chart, ByVal SignalTrace As modViewSignals.structAcousticSignal, ByVal strMainTitle As String, ByVal strSubTitle As String, ByVal strSubSubTitle As String, ByVal ShotSampleRate As Single) As Boolean
-        On Error GoTo L0
+        On Error GoTo PlotError
         Dim i As Integer
         Dim lDPCount As Integer
         Dim lSeries As Integer
@@ -666,12 +663,12 @@ L0:
         Return True
 
         Exit Function
-L0:
+PlotError:
         Return False
     End Function
 
     Private Function PlotStripChartBK(ByVal thisChart As Chart, ByVal SignalTrace As modViewSignals.structAcousticSignal, ByVal strMainTitle As String, ByVal strSubTitle As String, ByVal strSubSubTitle As String, ByVal ShotSampleRate As Single) As Boolean
-        On Error GoTo L0
+        On Error GoTo PlotError
         Dim i As Integer
         Dim lDPCount As Integer
         Dim lSeries As Integer
@@ -733,7 +730,7 @@ L0:
         Return True
 
         Exit Function
-L0:
+PlotError:
         Return False
     End Function
 
