@@ -1187,8 +1187,8 @@ ErrHandler:
                         Me.SignalTrace.FluidKick = Me.SignalTrace.FluidKick - (Me.SignalTrace.FluidKick - Me.SignalTrace.DataStart) \ 2
                     End If
 
-                    Dim k As Integer = Me.SignalTrace.FluidKick
-                    Dim o As Integer = Me.SignalTrace.DataStart
+                    Dim iFluidKick As Integer = Me.SignalTrace.FluidKick
+                    Dim iDataStart As Integer = Me.SignalTrace.DataStart
                     Dim i As Integer
 
                     ' Ctrl and/or Shift snap the kick back to a zero crossing: Ctrl+Shift uses the
@@ -1197,7 +1197,7 @@ ErrHandler:
                     If My.Computer.Keyboard.CtrlKeyDown = True Then
                         If My.Computer.Keyboard.ShiftKeyDown = True Then
                             ' FIND FIRST ZERO IN SIGNAL PRIOR TO FLUID KICK USING KICK FILTER TO PREVENT REFLECTIONS FROM BEING ACCEPTED AS A PICK!
-                            For i = k To o + 1 Step -1
+                            For i = iFluidKick To iDataStart + 1 Step -1
                                 ' Walks back from the kick toward data start + 1 and stops at the
                                 ' first index whose value is 0 or whose previous sample is
                                 ' negative. If no index qualifies, or the kick is not after the
@@ -1209,7 +1209,7 @@ ErrHandler:
                             Next i
                         Else
                             ' FIND FIRST ZERO IN SIGNAL PRIOR TO FLUID KICK USING AUTO AVERAGED DATA
-                            For i = k To o + 1 Step -1
+                            For i = iFluidKick To iDataStart + 1 Step -1
                                 If Me.SignalTrace.AutoAveragedData(i) = 0 Or Me.SignalTrace.AutoAveragedData(i - 1) < 0 Then
                                     Me.SignalTrace.FluidKick = i
                                     Exit For
@@ -1218,7 +1218,7 @@ ErrHandler:
                         End If
                     ElseIf My.Computer.Keyboard.ShiftKeyDown Then
                         ' FIND FIRST ZERO IN SIGNAL PRIOR TO FLUID KICK USING RAW DATA
-                        For i = k To o + 1 Step -1
+                        For i = iFluidKick To iDataStart + 1 Step -1
                             If Me.SignalTrace.DataPoints(i) = 0 Or Me.SignalTrace.DataPoints(i - 1) < 0 Then
                                 Me.SignalTrace.FluidKick = i
                                 Exit For
