@@ -29,7 +29,7 @@ Public Class dxucViewLastShot
         xtcMostRecentShot.Visible = False
         gcViews.Visible = False
 
-        Dim StatusCRCErrors As Boolean = False
+        Dim ReadSuccessful As Boolean = False
         Dim FFSHeader As modRead.FFSHeader_Type
 
 
@@ -50,11 +50,11 @@ Public Class dxucViewLastShot
         ReadStatus.SentPacket = modReadStatus.ToBytes_ReadStatusCommand(ReadStatusCommand, True)
 
         ReadStatus.ReceivedPacket = modPackets.GetPacket(ConnectedSerialPort, My.Settings.TOMS_ReadStatus, My.Settings.TA_ReadStatus, _
-                         My.Settings.PBMS_ReadStatus, My.Settings.PAMS_ReadStatus, StatusCRCErrors, strMessage, ReadStatus.SentPacket, intBytesRead, intBytesToRead)
+                         My.Settings.PBMS_ReadStatus, My.Settings.PAMS_ReadStatus, ReadSuccessful, strMessage, ReadStatus.SentPacket, intBytesRead, intBytesToRead)
 
-        ' StatusCRCErrors is True when the status packet was read successfully. False leads to the
-        ' error branch, so the flag means the opposite of its name.
-        If StatusCRCErrors Then
+        ' ReadSuccessful is True when the status packet was read successfully. False leads to the
+        ' error branch.
+        If ReadSuccessful Then
             ReadStatus = modReadStatus.Parse_ReadStatusCommand(ReadStatus.SentPacket, ReadStatus.ReceivedPacket, ReadStatusCommand.CRC, intBytesRead, intBytesToRead)
             My.Settings.FirmwareVersionELNOTIX = ReadStatus.FirmwareVersion.ToString
             My.Settings.DeviceClockTime = ReadStatus.Time.DateTime
@@ -146,11 +146,11 @@ Public Class dxucViewLastShot
 
         '** NOTE: upon success, contains the ENTIRE block of shot data: header, segment data(KEY FOR US), and footer
         '**       use ShotHeader.DataHeader.DataLength bytes for the segment data (ShotHeader.DataHeader.DataLength -252 to be exact).
-        ShotBlock = modAcousticShot.ReadShotBlockBytes(fMainForm, ShotHeader, ConnectedSerialPort, ShotBlockID, StatusCRCErrors, strMessage, True, True)
+        ShotBlock = modAcousticShot.ReadShotBlockBytes(fMainForm, ShotHeader, ConnectedSerialPort, ShotBlockID, ReadSuccessful, strMessage, True, True)
         ' The same flag convention applies here. A False flag or any returned message aborts the
         ' fetch, and the flag is cleared before exiting.
-        If Not StatusCRCErrors Or strMessage.Length > 0 Then
-            StatusCRCErrors = False
+        If Not ReadSuccessful Or strMessage.Length > 0 Then
+            ReadSuccessful = False
 
             Dim RetVal As DialogResult
 
@@ -178,7 +178,7 @@ Public Class dxucViewLastShot
         ' Each array holds cstMaximumSignalPoints + 1 entries. The sample count copied in below
         ' must not exceed that.
         Dim arrSignal(modViewSignals.cstMaximumSignalPoints) As Double
-        Dim arrAkXc(modViewSignals.cstMaximumSignalPoints) As Double
+        Dim SKSignal(modViewSignals.cstMaximumSignalPoints) As Double
         Dim AGSignal(modViewSignals.cstMaximumSignalPoints) As Double
 
 
@@ -191,7 +191,7 @@ Public Class dxucViewLastShot
 
         ' The order matters. arrSignal is rescaled first, and the auto-gain works on a copy so the
         ' raw trace stays un-gained. The start-kick filter then reads the auto-gained copy and
-        ' writes into arrAkXc.
+        ' writes into SKSignal.
         For i = 0 To intCount - 1
             arrSignal(i) = CDbl(ShotSampleData(i))
         Next
@@ -218,7 +218,7 @@ Public Class dxucViewLastShot
         '** 1. The signal to be filtered
         '** 2. The filtered signal
         '** 3. The maximum value of the signal (32767)
-        modViewSignals.SKFilter(AGSignal, arrAkXc, 32767)
+        modViewSignals.SKFilter(AGSignal, SKSignal, 32767)
 
 
         ' get coefficients cause we will display pressures
@@ -233,7 +233,7 @@ Public Class dxucViewLastShot
 
 
         ' If the full chart fails, the strip chart is not attempted and the results stay hidden.
-        If modPlotDeviceShot.PlotFullChartFromDevice(cfxFull, ShotHeader, arrSignal, arrAkXc, AGSignal, intCount) = False Then
+        If modPlotDeviceShot.PlotFullChartFromDevice(cfxFull, ShotHeader, arrSignal, SKSignal, AGSignal, intCount) = False Then
             '** If a false is returned then an error occurred.  Exit the procedure with error
             Dim RetVal As DialogResult
 
@@ -242,7 +242,7 @@ Public Class dxucViewLastShot
         End If
 
         '** NOTE: A False return value indicates a charting error occurred
-        If modPlotDeviceShot.PlotStripChartFromDevice(cfxStripChart, ShotHeader, p_str, arrSignal, arrAkXc, AGSignal, intCount) = False Then
+        If modPlotDeviceShot.PlotStripChartFromDevice(cfxStripChart, ShotHeader, p_str, arrSignal, SKSignal, AGSignal, intCount) = False Then
             '** If a false is returned then an error occurred.
             Dim RetVal As DialogResult
 
