@@ -246,8 +246,8 @@ Partial Public Class dxfrmRollingCount
         Dim AxisSection As DravoTec.WinForms.AxisSection
         Dim drSpacings As DataRow
         Dim i As Integer
-        Dim lngSearchID As Integer
-        Dim lngFoundUniqueID As Boolean
+        Dim lngNearestPeak As Integer
+        Dim blnFoundUniqueID As Boolean
         Dim lngNewID As Integer
         Dim blnFound As Boolean
         Dim lngTestIDCount As Integer
@@ -263,23 +263,23 @@ Partial Public Class dxfrmRollingCount
         lngNewID = 1
 
         blnFound = False
-        lngFoundUniqueID = False
+        blnFoundUniqueID = False
 
         ' TotalSpacings was just incremented, so this is always true. The loop takes the smallest
         ' positive ID not in use. The new slot still holds ID 0, so it never matches. Example: IDs
         ' 1, 2 and 4 give 3.
         If TotalSpacings > 0 Then
             Do Until blnFound
-                lngFoundUniqueID = False
+                blnFoundUniqueID = False
 
                 For lngTestIDCount = 0 To SpacingsArray.Length - 1
                     If SpacingsArray(lngTestIDCount).UniqueID = lngNewID Then
-                        lngFoundUniqueID = True
+                        blnFoundUniqueID = True
                         Exit For
                     End If
                 Next
 
-                If Not lngFoundUniqueID Then
+                If Not blnFoundUniqueID Then
                     blnFound = True
                 Else
                     lngNewID += 1
@@ -293,11 +293,11 @@ Partial Public Class dxfrmRollingCount
         'snap to peaks setting
         If Me.ceditSnapToPeaks.Checked = True Then
             'find nearest peak
-            lngSearchID = FindNearestPeak(SpacingsArray(intNewRecordIndex).StartTenCollarSpacing)
+            lngNearestPeak = FindNearestPeak(SpacingsArray(intNewRecordIndex).StartTenCollarSpacing)
 
             'if it's within the snap tolerance of the original, use that peak instead of the computed value.
-            If (Math.Abs(SpacingsArray(intNewRecordIndex).StartTenCollarSpacing - lngSearchID)) <= (CDbl(TenCollarSpacing) / 10) * Me.seditSnapToleranceCollars.EditValue Then
-                SpacingsArray(intNewRecordIndex).StartTenCollarSpacing = lngSearchID
+            If (Math.Abs(SpacingsArray(intNewRecordIndex).StartTenCollarSpacing - lngNearestPeak)) <= (CDbl(TenCollarSpacing) / 10) * Me.seditSnapToleranceCollars.EditValue Then
+                SpacingsArray(intNewRecordIndex).StartTenCollarSpacing = lngNearestPeak
             End If
         End If
 
@@ -308,11 +308,11 @@ Partial Public Class dxfrmRollingCount
         'snap to peaks setting
         If Me.ceditSnapToPeaks.Checked = True Then
             'find nearest peak
-            lngSearchID = FindNearestPeak(SpacingsArray(intNewRecordIndex).EndTenCollarSpacing)
+            lngNearestPeak = FindNearestPeak(SpacingsArray(intNewRecordIndex).EndTenCollarSpacing)
 
             'if it's within the snap tolerance of the original, use that peak instead of the computed value.
-            If (Math.Abs(SpacingsArray(intNewRecordIndex).EndTenCollarSpacing - lngSearchID)) <= (CDbl(TenCollarSpacing) / 10) * Me.seditSnapToleranceCollars.EditValue Then
-                SpacingsArray(intNewRecordIndex).EndTenCollarSpacing = lngSearchID
+            If (Math.Abs(SpacingsArray(intNewRecordIndex).EndTenCollarSpacing - lngNearestPeak)) <= (CDbl(TenCollarSpacing) / 10) * Me.seditSnapToleranceCollars.EditValue Then
+                SpacingsArray(intNewRecordIndex).EndTenCollarSpacing = lngNearestPeak
             End If
         End If
 
@@ -358,53 +358,53 @@ Partial Public Class dxfrmRollingCount
         Dim intTotalCount As Integer
         Dim dblPeakBasedCount As Double
         Dim dblSumOfPeakSpacings As Double
-        Dim lngThisSpacing As Integer
-        Dim lngPriorSpacing As Integer
-        Dim lngTotalPeaks As Integer
+        Dim lngThisPeak As Integer
+        Dim lngPriorPeak As Integer
+        Dim lngTotalPeakSpacings As Integer
         Dim i As Integer
-        Dim lngPeaks As Double
-        Dim intSpacingsCount As Double
+        Dim dblAveragePeakSpacing As Double
+        Dim dblThisPeakSpacing As Double
 
 
         intTotalCount = 0
 
         dblPeakBasedCount = 0#
         ' -1 is below DataStart, so the first interior peak only records its position.
-        lngPriorSpacing = -1
-        lngThisSpacing = -1
-        intSpacingsCount = 0#
-        lngPeaks = 0
-        lngTotalPeaks = 0
+        lngPriorPeak = -1
+        lngThisPeak = -1
+        dblThisPeakSpacing = 0#
+        dblAveragePeakSpacing = 0
+        lngTotalPeakSpacings = 0
         dblSumOfPeakSpacings = 0#
         For i = SignalTrace.DataStart To SignalTrace.FluidKick
             If SignalTrace.PeaksOnlyData(i) > 0 Then
                 intTotalCount += 1
                 ' Peaks exactly at DataStart or FluidKick are left out of the spacing average.
                 If i <> SignalTrace.DataStart And i <> SignalTrace.FluidKick Then
-                    lngThisSpacing = i
-                    If lngPriorSpacing >= SignalTrace.DataStart Then
-                        intSpacingsCount = lngThisSpacing - lngPriorSpacing
-                        lngTotalPeaks += 1
-                        dblSumOfPeakSpacings += intSpacingsCount
+                    lngThisPeak = i
+                    If lngPriorPeak >= SignalTrace.DataStart Then
+                        dblThisPeakSpacing = lngThisPeak - lngPriorPeak
+                        lngTotalPeakSpacings += 1
+                        dblSumOfPeakSpacings += dblThisPeakSpacing
                     End If
-                    lngPriorSpacing = lngThisSpacing
+                    lngPriorPeak = lngThisPeak
                 End If
             End If
         Next i
 
         'calculate this peak's average spacing
-        If lngTotalPeaks > 0 Then
-            lngPeaks = dblSumOfPeakSpacings / CDbl(lngTotalPeaks)
+        If lngTotalPeakSpacings > 0 Then
+            dblAveragePeakSpacing = dblSumOfPeakSpacings / CDbl(lngTotalPeakSpacings)
         Else
-            lngPeaks = 0
+            dblAveragePeakSpacing = 0
         End If
 
         'average Peak Spacing is then used to give an accurate count
-        If lngPeaks > 0 Then
+        If dblAveragePeakSpacing > 0 Then
             ' Count = span / mean gap between consecutive interior peaks. Example: DataStart 0,
             ' FluidKick 1000 and peaks at 100, 200, 300 give gaps of 100 and a count of 10. Fewer
             ' than two interior peaks give 0.
-            dblPeakBasedCount = (SignalTrace.FluidKick - SignalTrace.DataStart) / lngPeaks
+            dblPeakBasedCount = (SignalTrace.FluidKick - SignalTrace.DataStart) / dblAveragePeakSpacing
         Else
             dblPeakBasedCount = 0
         End If
