@@ -1216,13 +1216,13 @@ Public Class dxfrmViewShot
 
 
                     Dim Return_Count_Peaks As Integer = 0
-                    Dim RollingCalliperCount As Double = 0
+                    Dim PeakBasedCount As Double = 0
                     Dim Peaks_PreviousPosition As Integer = -1
                     Dim Peaks_CurrentPosition As Integer = -1
                     Dim Peaks_DistanceBetweenThem As Double = 0
-                    Dim Peaks_RollingAverage As Integer = 0
-                    Dim Peaks_RollingCalliperTotal As Double = 0
-                    Dim PeakBased_RollingCalliperCount As Double
+                    Dim Peaks_SpacingCount As Integer = 0
+                    Dim Peaks_SpacingTotal As Double = 0
+                    Dim Peaks_AverageSpacing As Double
 
 
                     For i As Integer = SignalTrace.DataStart To SignalTrace.FluidKick
@@ -1239,8 +1239,8 @@ Public Class dxfrmViewShot
                                     ' Calculate for peak-based calliper count...
 
                                     Peaks_DistanceBetweenThem = Peaks_CurrentPosition - Peaks_PreviousPosition
-                                    Peaks_RollingAverage += 1
-                                    Peaks_RollingCalliperTotal += Peaks_DistanceBetweenThem
+                                    Peaks_SpacingCount += 1
+                                    Peaks_SpacingTotal += Peaks_DistanceBetweenThem
 
                                 End If
 
@@ -1250,24 +1250,24 @@ Public Class dxfrmViewShot
                         End If
                     Next i
 
-                    If Peaks_RollingAverage > 0 Then
-                        PeakBased_RollingCalliperCount = Peaks_RollingCalliperTotal / Convert.ToDouble(Peaks_RollingAverage)
+                    If Peaks_SpacingCount > 0 Then
+                        Peaks_AverageSpacing = Peaks_SpacingTotal / Convert.ToDouble(Peaks_SpacingCount)
 
                     Else
-                        PeakBased_RollingCalliperCount = 0
+                        Peaks_AverageSpacing = 0
                     End If
 
-                    If PeakBased_RollingCalliperCount > 0 Then
+                    If Peaks_AverageSpacing > 0 Then
                         ' The count is the start-to-kick span divided by the average gap between
                         ' peaks. For example, inner peaks at 1100, 1200 and 1310 give gaps of 100
                         ' and 110, an average of 105, and 6000 / 105 = 57.1 collars.
-                        RollingCalliperCount = Convert.ToDouble(SignalTrace.FluidKick - SignalTrace.DataStart) / PeakBased_RollingCalliperCount
+                        PeakBasedCount = Convert.ToDouble(SignalTrace.FluidKick - SignalTrace.DataStart) / Peaks_AverageSpacing
                     Else
-                        RollingCalliperCount = 0
+                        PeakBasedCount = 0
                     End If
 
                     lcTotalPeaks.Text = "# of Peaks = " & String.Format("{0:0}", Return_Count_Peaks)
-                    lcPeakCount.Text = "Peak-Based Count = " & String.Format("{0:0.0}", RollingCalliperCount)
+                    lcPeakCount.Text = "Peak-Based Count = " & String.Format("{0:0.0}", PeakBasedCount)
 
                     lcTotalPeaks.Visible = True
                     lcPeakCount.Visible = True
