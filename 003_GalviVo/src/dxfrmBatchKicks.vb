@@ -78,7 +78,7 @@ Public Class dxfrmBatchKicks
                     DevExpress.XtraEditors.XtraMessageBox.Show("Unable to show shot signal!", "An error occurred!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
                     ' If the outgoing shot cannot be plotted, the new shot is not loaded either,
                     ' and the main charts keep the old one.
-                    GoTo L0
+                    Exit Function
                 End If
             End With
         End If
@@ -202,9 +202,6 @@ Public Class dxfrmBatchKicks
                 DevExpress.XtraEditors.XtraMessageBox.Show(strError, "Mark Fluid Kicks - Unable to Display!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
             End If
         End If
-
-        Exit Function
-L0:
     End Function
 
     Private Sub DisplayShotSignalBK(ByVal DataSamples() As Integer, ByVal pf As GalviVo.dxfrmProgress, ByVal ShotHeader As modAcousticShot.ShotHeader_Type)
@@ -605,7 +602,7 @@ L0:
     ''' chart half filled.
     ''' </summary>
     Private Function PlotFullChartBK(ByVal thisChart As Chart, ByVal SignalTrace As modViewSignals.structAcousticSignal, ByVal strMainTitle As String, ByVal strSubTitle As String, ByVal strSubSubTitle As String, ByVal ShotSampleRate As Single) As Boolean
-        On Error GoTo L0
+        On Error GoTo PlotError
         Dim i As Integer
         Dim lDPCount As Integer
         Dim lSeries As Integer
@@ -666,12 +663,12 @@ L0:
         Return True
 
         Exit Function
-L0:
+PlotError:
         Return False
     End Function
 
     Private Function PlotStripChartBK(ByVal thisChart As Chart, ByVal SignalTrace As modViewSignals.structAcousticSignal, ByVal strMainTitle As String, ByVal strSubTitle As String, ByVal strSubSubTitle As String, ByVal ShotSampleRate As Single) As Boolean
-        On Error GoTo L0
+        On Error GoTo PlotError
         Dim i As Integer
         Dim lDPCount As Integer
         Dim lSeries As Integer
@@ -733,7 +730,7 @@ L0:
         Return True
 
         Exit Function
-L0:
+PlotError:
         Return False
     End Function
 
@@ -1190,8 +1187,8 @@ ErrHandler:
                         Me.SignalTrace.FluidKick = Me.SignalTrace.FluidKick - (Me.SignalTrace.FluidKick - Me.SignalTrace.DataStart) \ 2
                     End If
 
-                    Dim k As Integer = Me.SignalTrace.FluidKick
-                    Dim o As Integer = Me.SignalTrace.DataStart
+                    Dim iFluidKick As Integer = Me.SignalTrace.FluidKick
+                    Dim iDataStart As Integer = Me.SignalTrace.DataStart
                     Dim i As Integer
 
                     ' Ctrl and/or Shift snap the kick back to a zero crossing: Ctrl+Shift uses the
@@ -1200,7 +1197,7 @@ ErrHandler:
                     If My.Computer.Keyboard.CtrlKeyDown = True Then
                         If My.Computer.Keyboard.ShiftKeyDown = True Then
                             ' FIND FIRST ZERO IN SIGNAL PRIOR TO FLUID KICK USING KICK FILTER TO PREVENT REFLECTIONS FROM BEING ACCEPTED AS A PICK!
-                            For i = k To o + 1 Step -1
+                            For i = iFluidKick To iDataStart + 1 Step -1
                                 ' Walks back from the kick toward data start + 1 and stops at the
                                 ' first index whose value is 0 or whose previous sample is
                                 ' negative. If no index qualifies, or the kick is not after the
@@ -1212,7 +1209,7 @@ ErrHandler:
                             Next i
                         Else
                             ' FIND FIRST ZERO IN SIGNAL PRIOR TO FLUID KICK USING AUTO AVERAGED DATA
-                            For i = k To o + 1 Step -1
+                            For i = iFluidKick To iDataStart + 1 Step -1
                                 If Me.SignalTrace.AutoAveragedData(i) = 0 Or Me.SignalTrace.AutoAveragedData(i - 1) < 0 Then
                                     Me.SignalTrace.FluidKick = i
                                     Exit For
@@ -1221,7 +1218,7 @@ ErrHandler:
                         End If
                     ElseIf My.Computer.Keyboard.ShiftKeyDown Then
                         ' FIND FIRST ZERO IN SIGNAL PRIOR TO FLUID KICK USING RAW DATA
-                        For i = k To o + 1 Step -1
+                        For i = iFluidKick To iDataStart + 1 Step -1
                             If Me.SignalTrace.DataPoints(i) = 0 Or Me.SignalTrace.DataPoints(i - 1) < 0 Then
                                 Me.SignalTrace.FluidKick = i
                                 Exit For
